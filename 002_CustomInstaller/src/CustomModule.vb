@@ -1,0 +1,5 @@
+Module CustomModule
+
+    Public Validated1, validated2, ValidateUninstall As Boolean
+
+End Module

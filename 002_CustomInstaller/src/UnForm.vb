@@ -1,0 +1,65 @@
+Imports Microsoft.Win32
+Public Class UnForm
+
+    Dim i As Integer
+
+    Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
+
+        i += 1
+
+        ValidateUninstall = False
+
+        Dim password As String
+        Dim father As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\ObtaZo\Netwatch", True)
+
+        If father Is Nothing Then
+
+            password = "admin"
+
+        Else
+
+            Dim str As Object = father.GetValue("arya")
+
+            If str Is Nothing Then
+
+                password = "admin"
+            Else
+
+                password = str.ToString
+
+            End If
+
+        End If
+
+        If password <> txtPassword.Text Then
+
+            MessageBox.Show("Plase Enter Valid Password")
+
+
+            ValidateUninstall = False
+
+            If i >= 3 Then
+
+                Me.Close()
+
+            End If
+
+        Else
+
+            ValidateUninstall = True
+
+            Me.Close()
+
+        End If
+
+    End Sub
+
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+
+        ValidateUninstall = False
+
+        Me.Close()
+
+    End Sub
+
+End Class

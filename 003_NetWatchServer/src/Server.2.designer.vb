@@ -1,0 +1,51 @@
+Partial Class Server
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MnuMain As System.Windows.Forms.MenuStrip
+    Friend WithEvents NetWorkToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BrowseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConfigureToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ClientToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConnectToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GrpMain As System.Windows.Forms.GroupBox
+    Friend WithEvents StatusStrip3 As System.Windows.Forms.StatusStrip
+    Friend WithEvents ErrorProvider1 As System.Windows.Forms.ErrorProvider
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents tblSidetool As System.Windows.Forms.ToolStrip
+    Friend WithEvents tbl_btn_All_Comp_Side As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbl_btn_All_Brose_Side As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbl_btn_All_Active_Side As System.Windows.Forms.ToolStripButton
+    Friend WithEvents AboutUsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DrWorkGroup As System.DirectoryServices.DirectoryEntry
+    Friend WithEvents mnu_Lst_AllClient As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ImgComputer As System.Windows.Forms.ImageList
+    Friend WithEvents ViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LargeIconToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SmallIconToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DetailsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ListToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel2 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents lblDt_time As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents TstDisconnect As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmSendMsg As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmSendFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuInventory As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LogOffToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RestartToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ShutDownToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TaskManagerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EnableTaskManagerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DisableTaskManagerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CommandPromptToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LockCommandPromptToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UnlockCommandPromptToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ManageRemoteCommandPromptToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DisconnectToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ObtaZoNetwatchHelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TblUpperTool As System.Windows.Forms.ToolStrip
+    Friend WithEvents tbl_btn_Config As System.Windows.Forms.ToolStripButton
+End Class

@@ -1,0 +1,699 @@
+Imports System.Threading
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.IO
+
+Imports UNOLibs.Net
+Imports Microsoft.Win32
+Imports System.Data.OleDb
+Imports CrystalDecisions.CrystalReports.Engine
+Imports CrystalDecisions.Shared
+Imports System.Threading.Thread
+Imports System.Windows.Forms.Application
+Imports CrystalDecisions.ReportSource
+Imports System.Data.SqlClient
+Imports System.Management
+
+Partial Public Class Server
+    Inherits System.Windows.Forms.Form
+
+    Private Sub Server_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        'SHOWHTML HELP FILE!!!!!
+        Dim fname As String
+        fname = Application.StartupPath() & "\App_Help\Netwatch Server.chm"
+        HelpProvider1.HelpNamespace = fname
+        'All Received  Files
+        If Not Directory.Exists(System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Netwatch Received Files") Then
+            Directory.CreateDirectory(System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Netwatch Received Files")
+        End If
+
+        'Fill Active List
+        activeList = New List(Of String)
+        lblDt_time.Text = DateTime.Now
+        getPort()
+        lstAllClients.Visible = True
+        lstClientLook.Visible = False
+        activePanel.Visible = False
+        ListDesktop = New List(Of String)
+        Dim getinfo As Boolean = GetLocalComputerInfo()
+        Call Connect()
+        FillComputerList()
+        tr = New Threading.Thread(AddressOf ListenToClients)
+        tr.Start()
+        SplitContainer1.Panel2Collapsed = True
+        Try
+            Server1 = New ServerClass(FilePort, True, "c:\") 'initializes the server object
+            Server1.IncomingPath = System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Netwatch Received Files\" 'defines the folder to write incomming files
+
+        Catch ex As System.Net.Sockets.SocketException
+            If ex.ErrorCode = "10048" Then
+                MessageBox.Show("File Transfer Port is Already in Use!", "ObtaZo Netwatch", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
+        Catch ex As Exception
+
+        End Try
+
+        'DEMO================
+        If demo = "Y" Then
+            Dim s As New frmDemoDisplay
+            s.ShowDialog()
+        End If
+        Uno_CLIENT = New ClientClass
+    End Sub
+
+    Private Sub OnDiagnosticMessage(ByVal Args As String) Handles Server1.DiagnosticMessage 'Fires when a diagnostic message is raised.
+
+        OutPutBox.Invoke(New ShowMessageCallback_Uno(AddressOf Me.ShowMessage_Uno), New Object() {Args})
+        If Args = "File transfer session terminated OK" Then
+            Dim sendThread As New System.Threading.Thread(AddressOf Me.SendMessage2)
+            sendThread.Start()
+        End If
+    End Sub
+
+
+    Public Sub SendMessage2()
+        Try
+            Dim strServer As String
+            strServer = fileTransferClient
+            Dim port As Int32
+            port = IncomingPort
+            Dim HostEntry As IPHostEntry
+            HostEntry = Dns.Resolve(strServer)
+            Dim ipAddr As IPAddress
+            ipAddr = HostEntry.AddressList(0)
+            Dim serverEndPoint As IPEndPoint
+            serverEndPoint = New IPEndPoint(ipAddr, port)
+            '--------------------------------
+            'connect to remote server
+            '--------------------------------
+            Dim client As TcpClient
+            client = New TcpClient()
+            client.Connect(serverEndPoint)
+            '--------------------------------
+
+            '--------------------------------
+            'send a message protocol to remote server
+            '--------------------------------
+            Dim networkStream As NetworkStream
+            networkStream = client.GetStream
+
+            Dim writer As StreamWriter
+            writer = New StreamWriter(networkStream)
+            Dim sendStr As String
+            sendStr = "###MESSAGE###" & "File Transfer Completed "
+
+            writer.WriteLine(sendStr)
+            writer.Flush()
+            '--------------------------------
+
+            '--------------------------------
+            'read any results from the server
+            '--------------------------------
+            Dim reader As StreamReader
+            reader = New StreamReader(networkStream)
+            Dim res As String
+
+            res = reader.ReadLine()
+
+            If res = "###OK###" Then
+
+            Else
+
+            End If
+
+            reader.Close()
+            writer.Close()
+            networkStream.Close()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+
+    End Sub
+
+    Private Sub ShowMessage_Uno(ByVal Text As String)
+        OutPutBox.Text = OutPutBox.Text & vbCrLf & Text
+    End Sub
+
+
+    Private Sub OnIncomingMessage(ByVal Args As ServerClass.InMessEvArgs) Handles Server1.IncomingMessage 'fires when a message is recived
+        Dim strd As String
+        strd = Dns.Resolve(Args.senderIP.ToString).HostName & " " & ":" & " " & Args.message
+        fileTransferClient = Dns.Resolve(Args.senderIP.ToString).HostName
+        OutPutBox.Invoke(New ShowMessageCallback_Uno(AddressOf Me.ShowMessage_Uno), New Object() {strd})
+    End Sub
+
+    Private Sub getPort()
+        Dim rkCurrentUser As RegistryKey
+        Dim iPortNo, outPort, fileP, deskP As Object
+        Try
+            rkCurrentUser = Registry.CurrentUser.OpenSubKey("Software\ObtaZo\Netwatch", True)
+
+            If rkCurrentUser Is Nothing Then
+                Registry.CurrentUser.CreateSubKey("Software\ObtaZo\Netwatch")
+            End If
+            rkCurrentUser = Registry.CurrentUser.OpenSubKey("Software\ObtaZo\Netwatch", True)
+
+            iPortNo = rkCurrentUser.GetValue("IPort")
+            If iPortNo Is Nothing Or CType(iPortNo, String) = "" Then
+                IncomingPort = 63001
+            Else
+                IncomingPort = CType(iPortNo, Integer)
+            End If
+
+            outPort = rkCurrentUser.GetValue("OPort")
+            If outPort Is Nothing Or CType(outPort, String) = "" Then
+                OutGoingPort = 63002
+            Else
+                OutGoingPort = CType(outPort, Integer)
+            End If
+
+            fileP = rkCurrentUser.GetValue("file")
+            If fileP Is Nothing Or CType(fileP, String) = "" Then
+                FilePort = 5900
+            Else
+                FilePort = CType(fileP, Integer)
+            End If
+
+            deskP = rkCurrentUser.GetValue("desk")
+            If deskP Is Nothing Or CType(deskP, String) = "" Then
+                DeskTopPort = 5901
+            Else
+                DeskTopPort = CType(deskP, Integer)
+            End If
+
+            Exit Sub
+        Catch ex As Exception
+            MsgBox("Sorry Error Occured")
+        Finally
+            If rkCurrentUser Is Nothing Then
+            Else
+                rkCurrentUser.Close()
+            End If
+        End Try
+
+    End Sub
+
+    Private Sub FillComputerList()
+
+        Dim cmd As New OleDbCommand
+
+        cmd.CommandType = CommandType.Text
+        cmd.Connection = cn
+        cmd.CommandText = "select * from allComp where DomainName=?"
+        cmd.Parameters.AddWithValue("@DomainName", If(m_local_domain_name, ""))
+
+        Dim da As New OleDbDataAdapter
+        da.SelectCommand = cmd
+        Dim ds As New DataSet
+
+        da.Fill(ds)
+        lstAllClients.Items.Clear()
+        Dim i As Integer
+        For i = 0 To ds.Tables(0).Rows.Count - 1
+            If m_local_computer_name = ds.Tables(0).Rows(i).Item(1).ToString Then
+                'nothing
+            Else
+                Dim itm As New ListViewItem(ds.Tables(0).Rows(i).Item(1).ToString, 0)
+                itm.SubItems.Add(ds.Tables(0).Rows(i).Item(2).ToString)
+                lstAllClients.Items.AddRange(New ListViewItem() {itm})
+            End If
+        Next
+    End Sub
+    Private Sub FillActiveList()
+        lstActive.Items.Clear()
+        Dim i As Integer
+        For i = 0 To activeList.Count - 1
+            Dim itm As New ListViewItem(activeList(i).ToString, 0)
+            Dim cmd As OleDbCommand = New OleDbCommand
+            cmd.CommandType = CommandType.Text
+            cmd.Connection = cn
+            cmd.CommandText = "select IPAddress from allComp where DomainName=? and ComputerName=?"
+            cmd.Parameters.AddWithValue("@DomainName", If(m_local_domain_name, ""))
+            cmd.Parameters.AddWithValue("@ComputerName", activeList(i).ToString)
+            Dim ip As String
+            If cn.State = ConnectionState.Closed Then
+                cn.Open()
+            End If
+            ip = cmd.ExecuteScalar
+            If cn.State = ConnectionState.Open Then
+                cn.Close()
+            End If
+            itm.SubItems.Add(ip)
+            cmd.Dispose()
+
+            lstActive.Items.AddRange(New ListViewItem() {itm})
+        Next
+
+    End Sub
+    Function GetLocalComputerInfo() As Boolean
+        Dim Query As String = "SELECT * FROM Win32_ComputerSystem"
+        Dim scope As New ManagementScope("root\cimv2")
+        Dim managementQuery As New SelectQuery(Query)
+        Dim searcher As New ManagementObjectSearcher(scope, managementQuery)
+        Dim moc As ManagementObjectCollection = searcher.Get()
+        For Each obj As ManagementObject In moc
+            m_local_domain_name = obj("Domain")
+            m_local_computer_name = obj("Name")
+
+        Next
+
+        Return True
+    End Function
+    'CODE UNO USE===========================================
+
+    Private Sub tbl_btn_All_Comp_Side_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbl_btn_All_Comp_Side.Click
+        lstAllClients.Visible = True
+        lstClientLook.Visible = False
+        activePanel.Visible = False
+        TstDisconnect.Visible = False
+        tsmSendMsg.Visible = False
+        tsmSendFile.Visible = False
+        mnuInventory.Visible = False
+        SoftwareControlMNU.Visible = False
+        ViewToolStripMenuItem.Visible = True
+        LogOffToolStripMenuItem.Visible = False
+        RestartToolStripMenuItem.Visible = False
+        ShutDownToolStripMenuItem.Visible = False
+        TaskManagerToolStripMenuItem.Visible = False
+        CommandPromptToolStripMenuItem.Visible = False
+        DesktopToolStripMenuItem.Visible = False
+        tblFile.Enabled = False
+        tblMessage.Enabled = False
+        tbl_btn_Send_All.Enabled = False
+        tbl_CMD.Enabled = False
+        tbnTask.Enabled = False
+        tblDeskView.Enabled = False
+        TbsSoft.Enabled = False
+    End Sub
+
+    Private Sub tbl_btn_All_Brose_Side_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbl_btn_All_Brose_Side.Click
+        lstAllClients.Visible = False
+        lstClientLook.Visible = True
+        activePanel.Visible = False
+        Dim b As New frmBrowse
+        b.ShowDialog()
+        FillComputerList()
+        lstAllClients.Visible = True
+        lstClientLook.Visible = False
+        activePanel.Visible = False
+        TstDisconnect.Visible = False
+        tsmSendMsg.Visible = False
+        tsmSendFile.Visible = False
+        mnuInventory.Visible = False
+        SoftwareControlMNU.Visible = False
+        ViewToolStripMenuItem.Visible = True
+        LogOffToolStripMenuItem.Visible = False
+        RestartToolStripMenuItem.Visible = False
+        ShutDownToolStripMenuItem.Visible = False
+        TaskManagerToolStripMenuItem.Visible = False
+        CommandPromptToolStripMenuItem.Visible = False
+        DesktopToolStripMenuItem.Visible = False
+        tblFile.Enabled = False
+        tblMessage.Enabled = False
+        tbl_btn_Send_All.Enabled = False
+        tbl_CMD.Enabled = False
+        tbnTask.Enabled = False
+        tblDeskView.Enabled = False
+        TbsSoft.Enabled = False
+        TbsSoft.Enabled = False
+    End Sub
+
+    Private Sub tbl_btn_All_Active_Side_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbl_btn_All_Active_Side.Click
+        lstAllClients.Visible = False
+        lstClientLook.Visible = False
+        activePanel.Visible = True
+
+
+    End Sub
+
+    Private Sub ListenToClients()
+
+        Dim hostEntry As IPHostEntry
+        'Dns.GetHostName() gets the host name of the local computer
+        hostEntry = Dns.Resolve(Dns.GetHostName())
+        Dim ipAddr As IPAddress
+        ipAddr = hostEntry.AddressList(0)
+        'Create a tcp/ip endpoint
+        Dim serverEndPoint As IPEndPoint
+        serverEndPoint = New IPEndPoint(ipAddr, OutGoingPort)
+        'Listen for incomming connections
+        Dim server As TcpListener
+        server = New TcpListener(serverEndPoint)
+        server.Start()
+        listening = True
+        While (listening)
+            While Not server.Pending() And listening
+                Application.DoEvents()
+                Sleep(10)
+            End While
+            If Not listening Then Exit While
+            Application.DoEvents()
+            'Accept the connection
+            Dim client As TcpClient
+            client = server.AcceptTcpClient()
+
+            'The Accepttcpclient() method blocks on the listener until
+            '     a client has made a connection.
+            Dim networkStream As NetworkStream
+            networkStream = client.GetStream
+
+            Dim reader As StreamReader
+            reader = New StreamReader(networkStream)
+
+            Dim readStr, reqStr As String
+            readStr = reader.ReadLine
+            reqStr = readStr.ToUpper
+            Dim writer As StreamWriter
+            writer = New StreamWriter(networkStream)
+            Try
+                If reqStr = "###ARE YOU MY SERVER###" Then
+                    writer.WriteLine("###YES###")
+                    writer.Flush()
+                ElseIf reqStr.Contains("###MSG###") Then
+                    OutPutBox.Invoke(New ShowMessageCallback(AddressOf Me.ShowMessage), New Object() {reqStr})
+                    writer.WriteLine("###OK###")
+                    writer.Flush()
+                ElseIf reqStr.Contains("###FILE###") Then
+                    FILENAME = reqStr.Substring(11, (reqStr.Length - 14))
+                    If FILENAME.Contains("\") Then
+                        FILENAME = FILENAME.Substring(FILENAME.LastIndexOf("\") + 1, (FILENAME.Length - FILENAME.LastIndexOf("\") - 1))
+                    End If
+                    writer.WriteLine("###OK###")
+                    writer.Flush()
+                    trFile = New Threading.Thread(AddressOf ListenToServerFOR_fiLE)
+                    trFile.Start()
+                Else
+                    writer.WriteLine("###NO###")
+                    writer.Flush()
+                End If
+            Catch ex As Exception
+            Finally
+                writer.Close()
+                reader.Close()
+                networkStream.Close()
+                client.Close()
+            End Try
+
+
+        End While
+        server.Stop()
+    End Sub
+
+    Public Sub ListenToServerFOR_fiLE()
+        Dim hostEntry As IPHostEntry
+        'Dns.GetHostName() gets the host name of the local computer
+        hostEntry = Dns.Resolve(Dns.GetHostName())
+        Dim ipAddr As IPAddress
+        ipAddr = hostEntry.AddressList(0)
+        Dim listening As Boolean
+        'Create a tcp/ip endpoint
+        Dim serverEndPoint As IPEndPoint
+        serverEndPoint = New IPEndPoint(ipAddr, FilePort)
+        'Listen for incomming connections
+        Dim server As TcpListener
+        server = New TcpListener(serverEndPoint)
+        Dim fileplace As String
+        Dim msg As String
+        Try
+            server.Start()
+            listening = True
+            While Not server.Pending() And listening
+                Sleep(10)
+            End While
+            If Not listening Then
+            Else
+                'Accept the connection
+                Dim client As TcpClient
+                client = server.AcceptTcpClient()
+
+
+                'The Accepttcpclient() method blocks on the listener until
+                '     a client has made a connection.
+                Dim networkStream As NetworkStream
+                networkStream = client.GetStream
+
+                If Not FILENAME = "" Then
+                    If Not Directory.Exists(System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Netwatch Received Files") Then
+                        Directory.CreateDirectory(System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Netwatch Received Files")
+                    End If
+                    fileplace = System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Netwatch Received Files\" & FILENAME
+                Else
+                    fileplace = System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Netwatch Received Files\1"
+                End If
+                Using originalFileStream As FileStream = New FileStream(fileplace, FileMode.Create)
+                    Using binWriter As New BinaryWriter(originalFileStream)
+                        Using binReader As New BinaryReader(networkStream)
+                            Dim numBytes As Long
+                            Dim remaining As Integer
+                            Dim buffer(81919) As Byte
+                            Dim bytesRead As Integer
+                            numBytes = binReader.ReadInt64
+                            remaining = Convert.ToInt32(numBytes)
+                            If remaining < 0 Then
+                                Throw New ArgumentOutOfRangeException("numBytes")
+                            End If
+                            Do While remaining > 0
+                                bytesRead = binReader.Read(buffer, 0, Math.Min(buffer.Length, remaining))
+                                If bytesRead = 0 Then Exit Do
+                                binWriter.Write(buffer, 0, bytesRead)
+                                remaining -= bytesRead
+                            Loop
+                        End Using
+                    End Using
+                End Using
+
+                msg = FILENAME & " is Recived" & vbNewLine & " And Saved In " & fileplace
+                MESS = msg
+                OutPutBox.Invoke(New ShowMessageCallback(AddressOf Me.ShowMessage), New Object() {MESS})
+
+                client.Close()
+            End If
+
+            server.Stop()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+            listening = False
+        End Try
+    End Sub
+
+    Private Sub ShowMessage(ByVal text As String)
+
+        Dim payload As String = text.Substring(9, (text.Length - 12))
+        Dim alltext, s As String
+        alltext = OutPutBox.Text & vbNewLine & payload
+        s = payload.Substring(0, payload.IndexOf(":"))
+        If Me.WindowState = FormWindowState.Minimized Then
+            Me.WindowState = FormWindowState.Maximized
+        End If
+        OutPutBox.Text = alltext
+    End Sub
+'-----------------------------------------------------------------------
+
+    Private Sub TileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TileToolStripMenuItem.Click
+        lstActive.View = View.Tile
+    End Sub
+
+    Private Sub LargeIconToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LargeIconToolStripMenuItem.Click
+        lstActive.View = View.LargeIcon
+    End Sub
+
+    Private Sub SmallIconToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SmallIconToolStripMenuItem.Click
+        lstActive.View = View.SmallIcon
+    End Sub
+
+    Private Sub DetailsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DetailsToolStripMenuItem.Click
+        lstActive.View = View.Details
+    End Sub
+
+    Private Sub ListToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListToolStripMenuItem.Click
+        lstActive.View = View.List
+    End Sub
+
+    Private Sub LockCmd()
+        Dim rkCurrentUser As RegistryKey
+        Try
+            rkCurrentUser = Registry.CurrentUser.OpenSubKey("Software\Policies\Microsoft\Windows\System", True)
+
+            If rkCurrentUser Is Nothing Then
+                Registry.CurrentUser.CreateSubKey("Software\Policies\Microsoft\Windows\System")
+            End If
+            rkCurrentUser = Registry.CurrentUser.OpenSubKey("Software\Policies\Microsoft\Windows\System", True)
+
+            rkCurrentUser.SetValue("DisableCmd", 1, RegistryValueKind.DWord)
+
+            MsgBox("Successfully Locked")
+            Exit Sub
+        Catch ex As Exception
+            MsgBox("Sorry Error Occured")
+        Finally
+            If rkCurrentUser Is Nothing Then
+            Else
+                rkCurrentUser.Close()
+            End If
+        End Try
+
+    End Sub
+    Private Sub UnlockCMD()
+        Dim rkCurrentUser As RegistryKey
+        Try
+            rkCurrentUser = Registry.CurrentUser.OpenSubKey("Software\Policies\Microsoft\Windows\System", True)
+
+            If rkCurrentUser Is Nothing Then
+                Registry.CurrentUser.CreateSubKey("Software\Policies\Microsoft\Windows\System")
+            End If
+            rkCurrentUser = Registry.CurrentUser.OpenSubKey("Software\Policies\Microsoft\Windows\System", True)
+
+            rkCurrentUser.SetValue("DisableCmd", 0, RegistryValueKind.DWord)
+
+            MsgBox("Successfully Unlocked")
+            Exit Sub
+        Catch ex As Exception
+            MsgBox("Sorry Error Occured")
+        Finally
+            If rkCurrentUser Is Nothing Then
+            Else
+                rkCurrentUser.Close()
+            End If
+        End Try
+
+    End Sub
+    Public Sub SendMessage()
+        Try
+            Dim strServer As String
+            strServer = Client
+            Dim port As Int32
+            port = IncomingPort
+
+            Dim HostEntry As IPHostEntry
+            HostEntry = Dns.Resolve(strServer)
+            Dim ipAddr As IPAddress
+            ipAddr = HostEntry.AddressList(0)
+            Dim serverEndPoint As IPEndPoint
+            serverEndPoint = New IPEndPoint(ipAddr, port)
+            '--------------------------------
+            'connect to remote server
+            '--------------------------------
+            Dim tcpClient As TcpClient
+            tcpClient = New TcpClient()
+            tcpClient.Connect(serverEndPoint)
+            '--------------------------------
+
+            '--------------------------------
+            'send a message protocol to remote server
+            '--------------------------------
+            Dim networkStream As NetworkStream
+            networkStream = tcpClient.GetStream
+
+            Dim writer As StreamWriter
+            writer = New StreamWriter(networkStream)
+            Dim sendStr As String
+            If Action = "SHUTDOWN" Then
+                sendStr = "###SHUTDOWN###"
+                writer.WriteLine(sendStr)
+            End If
+            If Action = "REBOOT" Then
+                sendStr = "###REBOOT###"
+                writer.WriteLine(sendStr)
+            End If
+            If Action = "LOGOFF" Then
+                sendStr = "###LOGOFF###"
+                writer.WriteLine(sendStr)
+            End If
+            If Action = "LOCKCMD" Then
+                sendStr = "###LOCKCMD###"
+                writer.WriteLine(sendStr)
+            End If
+            If Action = "UNLOCKCMD" Then
+                sendStr = "###UNLOCKCMD###"
+                writer.WriteLine(sendStr)
+            End If
+            If Action = "MESSAGE" Then
+                sendStr = "###MESSAGE###" & MESS
+                writer.WriteLine(sendStr)
+            End If
+            If Action = "DISTASK" Then
+                sendStr = "###DISTASK###"
+                writer.WriteLine(sendStr)
+            End If
+            If Action = "ENABLETASK" Then
+                sendStr = "###ENABLETASK###"
+                writer.WriteLine(sendStr)
+            End If
+            If Action = "CONNECT" Then
+                sendStr = "###CONNECT###"
+                writer.WriteLine(sendStr)
+            End If
+            If Action = "to" Then
+                sendStr = "to"
+                writer.WriteLine(sendStr)
+            End If
+            writer.Flush()
+            '--------------------------------
+            Dim reader As StreamReader
+            reader = New StreamReader(networkStream)
+            Dim res As String
+            res = reader.ReadLine
+            If res = "###OK###" Then
+                If Action = "CONNECT" Then
+                    lstActive.Invoke(New UpdateActiveList(AddressOf Me.UpdateList), New Object() {strServer})
+                End If
+                If MsgBool Then
+                    'active
+                Else
+                    MsgBox("Operation Performed!!!", MsgBoxStyle.Information, "Accepted by client")
+                End If
+
+            Else
+                If Action = "CONNECT" Then
+                    MessageBox.Show("Sorry!Could Not Connected")
+                End If
+            End If
+            reader.Close()
+            writer.Close()
+            networkStream.Close()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+
+    End Sub
+    Private Sub UpdateList(ByVal host As String)
+        Try
+            If Not activeList.Contains(host) Then
+                activeList.Insert(activeList.Count, host)
+                FillActiveList()
+            End If
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub LogOffToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LogOffToolStripMenuItem.Click
+        If Me.lstActive.SelectedItems.Count > 0 Then
+            Client = lstActive.SelectedItems(0).Text
+            Action = "LOGOFF"
+            trSendMessage = New Threading.Thread(AddressOf SendMessage)
+            trSendMessage.Start()
+
+        End If
+    End Sub
+
+    Private Sub RestartToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RestartToolStripMenuItem.Click
+        If Me.lstActive.SelectedItems.Count > 0 Then
+            Client = lstActive.SelectedItems(0).Text
+            Action = "REBOOT"
+            trSendMessage = New Threading.Thread(AddressOf SendMessage)
+            trSendMessage.Start()
+        End If
+    End Sub
+
+    Private Sub ShutDownToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShutDownToolStripMenuItem.Click
+        If Me.lstActive.SelectedItems.Count > 0 Then
+            Client = lstActive.SelectedItems(0).Text
+            Action = "SHUTDOWN"
+            trSendMessage = New Threading.Thread(AddressOf SendMessage)
+            trSendMessage.Start()
+        End If
+    End Sub
+
+
+End Class
