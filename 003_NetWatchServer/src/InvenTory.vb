@@ -435,7 +435,7 @@ Public Class InvenTory
     ''' only the first shows "Saved".
     ''' </summary>
     Private Sub LockSoft(ByVal softname As String, ByVal keyname As String)
-        keyname = keyname.Substring(0, keyname.LastIndexOf(".") - 1)
+        keyname = keyname.Substring(0, keyname.LastIndexOf("."))
 
         Try
             ' OpenSubKey returns Nothing when the Policies\Explorer key does not exist. The
@@ -493,7 +493,7 @@ Public Class InvenTory
     ''' on the Explorer key untouched. It does nothing when the subkey or the value is absent.
     ''' </summary>
     Private Sub UnLockSoft(ByVal keyname As String)
-        keyname = keyname.Substring(0, keyname.LastIndexOf(".") - 1)
+        keyname = keyname.Substring(0, keyname.LastIndexOf("."))
         Try
 
             ' The read-only open checks that the subkey exists before it is reopened with write

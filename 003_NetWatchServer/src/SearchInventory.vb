@@ -12,6 +12,7 @@ Public Class SearchInventory
     Dim InfoRows As New List(Of String())
     Dim SoftRows As New List(Of String())
     Dim ProcRows As New List(Of String())
+    Dim FolderFiles As New Dictionary(Of String, String())
 
     ''' <summary>
     ''' Only styles the bar; the search itself is started by Timer1, so the form can appear first.
@@ -118,9 +119,10 @@ Public Class SearchInventory
     End Sub
 
     ''' <summary>
-    ''' The program's file: the executable in its install folder named like the product, else the
-    ''' first one there; "" when the folder is unknown or holds none (such a program can't be
-    ''' locked). A remote folder is read through the computer's administrative share.
+    ''' The program's file: the one in its install folder named as the product (with or without an
+    ''' extension), else the first .exe there; "" when the folder is unknown or holds neither (such
+    ''' a program can't be locked). A remote folder is read through the computer's administrative
+    ''' share.
     ''' </summary>
     Private Function ProgramFile(ByVal folder As String, ByVal product As String) As String
         If folder = "" Then Return ""
@@ -129,15 +131,19 @@ Public Class SearchInventory
             If InventoryCompName <> m_local_computer_name AndAlso folder.Length > 1 AndAlso folder(1) = ":"c Then
                 path = "\\" & InventoryCompName & "\" & folder(0) & "$" & folder.Substring(2)
             End If
-            If Not IO.Directory.Exists(path) Then Return ""
-            Dim files() As String = IO.Directory.GetFiles(path, "*.exe")
-            If files.Length = 0 Then Return ""
-            For Each f As String In files
-                If product.ToLower.StartsWith(IO.Path.GetFileNameWithoutExtension(f).ToLower) Then
-                    Return IO.Path.Combine(folder, IO.Path.GetFileName(f))
+            ' Many programs share a folder, so each folder is listed once.
+            If Not FolderFiles.ContainsKey(path) Then
+                FolderFiles(path) = If(IO.Directory.Exists(path), IO.Directory.GetFiles(path), New String() {})
+            End If
+            Dim found As String = ""
+            For Each f As String In FolderFiles(path)
+                Dim name As String = IO.Path.GetFileName(f)
+                If String.Equals(name, product, StringComparison.OrdinalIgnoreCase) OrElse String.Equals(IO.Path.GetFileNameWithoutExtension(name), product, StringComparison.OrdinalIgnoreCase) Then
+                    Return IO.Path.Combine(folder, name)
                 End If
+                If found = "" AndAlso name.ToLower.EndsWith(".exe") Then found = IO.Path.Combine(folder, name)
             Next
-            Return IO.Path.Combine(folder, IO.Path.GetFileName(files(0)))
+            Return found
         Catch ex As Exception
             Return ""
         End Try
