@@ -36,7 +36,7 @@ Public Class SearchComputer
             Application.DoEvents()
             objErr = System.Net.Dns.GetHostEntry(reg.Name)
             ' Uses the first resolved address.
-            strIP = objErr.AddressList(0).Address
+            strIP = objErr.AddressList(0).ToString
             InsertComputer(Connection.m_local_domain_name, reg.Name, strIP)
         Next
 

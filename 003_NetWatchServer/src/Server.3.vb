@@ -374,7 +374,7 @@ Partial Public Class Server
                     writer.WriteLine("###OK###")
                     writer.Flush()
                 ElseIf reqStr.Contains("###FILE###") Then
-                    FILENAME = reqStr.Substring(11, (reqStr.Length - 14))
+                    FILENAME = reqStr.Substring(10, (reqStr.Length - 13))
                     If FILENAME.Contains("\") Then
                         FILENAME = FILENAME.Substring(FILENAME.LastIndexOf("\") + 1, (FILENAME.Length - FILENAME.LastIndexOf("\") - 1))
                     End If
