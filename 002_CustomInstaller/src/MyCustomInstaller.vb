@@ -44,6 +44,10 @@ Imports System.IO
 
         PortSettings()
 
+        Dim languageForm As New LanguageSetting
+
+        languageForm.ShowDialog()
+
         If Validated1 And validated2 Then
 
             Exit Sub
@@ -75,14 +79,14 @@ Imports System.IO
 
             father = Registry.CurrentUser.OpenSubKey("Software\ObtaZo\Netwatch", True)
 
-            father.SetValue("iport", "63001", RegistryValueKind.String)
-            father.SetValue("Oport", "63002", RegistryValueKind.String)
+            father.SetValue("IPort", "63001", RegistryValueKind.String)
+            father.SetValue("OPort", "63002", RegistryValueKind.String)
             father.SetValue("file", "5900", RegistryValueKind.String)
             father.SetValue("desk", "5901", RegistryValueKind.String)
 
             Try
 
-                father.DeleteValue("arya")
+                father.DeleteValue("pwval")
 
             Catch ex As Exception
 
@@ -155,9 +159,9 @@ Imports System.IO
 
         End Try
 
-        If IO.File.Exists(Environment.SystemDirectory.Substring(0, 1).ToUpper + ":\Program Files\ObtaZo\ObtaZo NetWatch Client\NetWatchClient.exe") Then
+        If IO.File.Exists(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) + "\ObtaZo\ObtaZo NetWatch Client\NetWatchClient.exe") Then
 
-            Process.Start(Environment.SystemDirectory.Substring(0, 1).ToUpper + ":\Program Files\ObtaZo\ObtaZo NetWatch Client\NetWatchClient.exe")
+            Process.Start(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) + "\ObtaZo\ObtaZo NetWatch Client\NetWatchClient.exe")
 
         End If
 

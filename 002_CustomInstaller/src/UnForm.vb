@@ -18,7 +18,7 @@ Public Class UnForm
 
         Else
 
-            Dim str As Object = father.GetValue("arya")
+            Dim str As Object = father.GetValue("pwval")
 
             If str Is Nothing Then
 

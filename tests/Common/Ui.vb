@@ -17,6 +17,7 @@ Public Class Ui
     Public OnDialog As Func(Of Form, Boolean)
     Private WithEvents Timer As New System.Windows.Forms.Timer With {.Interval = 40}
     Private ReadOnly handled As New HashSet(Of Form)
+    Private ReadOnly busy As New HashSet(Of Form)
 
     Public Sub New()
         Timer.Start()
@@ -52,8 +53,14 @@ Public Class Ui
                 End SyncLock
                 Dim result As DialogResult = Answer
                 f.BeginInvoke(New MethodInvoker(Sub() f.DialogResult = result))
-            ElseIf f.Modal AndAlso OnDialog IsNot Nothing Then
-                If OnDialog(f) Then handled.Add(f)
+            ElseIf f.Modal AndAlso OnDialog IsNot Nothing AndAlso Not busy.Contains(f) Then
+                ' Posted, so that a message box the answer opens doesn't hold up this timer.
+                busy.Add(f)
+                Dim form As Form = f
+                f.BeginInvoke(New MethodInvoker(Sub()
+                                                    If OnDialog(form) Then handled.Add(form)
+                                                    busy.Remove(form)
+                                                End Sub))
             End If
         Next
     End Sub
