@@ -10,6 +10,7 @@ Public Class cleint
     Private WithEvents Server1 As UNOLibs.Net.ServerClass
     Private listener As TcpListener
     Private tr As Threading.Thread
+    Private closing As Boolean = False
     Private Delegate Sub ShowMessageCallback(ByVal text As String)
 
     Private Sub cleint_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -43,6 +44,9 @@ Public Class cleint
     End Sub
 
     Private Sub cleint_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' Application.Exit closes this form again under Mono.
+        If closing Then Return
+        closing = True
         listening = False
         If listener IsNot Nothing Then listener.Stop()
         Application.Exit()
@@ -251,29 +255,34 @@ Public Class cleint
     End Sub
 
     Private Sub mnuSendFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSendFile.Click
-        Dim f As New FrmSendFile
-        f.DirectoryEntry1.Path = "WinNT://" & m_local_domain_name
-        f.ShowDialog()
+        Using f As New FrmSendFile
+            f.DirectoryEntry1.Path = "WinNT://" & m_local_domain_name
+            f.ShowDialog()
+        End Using
     End Sub
 
     Private Sub mnuChatHistory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuChatHistory.Click
-        Dim f As New FrmChatHistory(OutputBox.Text)
-        f.ShowDialog()
+        Using f As New FrmChatHistory(OutputBox.Text)
+            f.ShowDialog()
+        End Using
     End Sub
 
     Private Sub mnuPorts_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPorts.Click
-        Dim f As New FrmPortDisplay
-        f.ShowDialog()
+        Using f As New FrmPortDisplay
+            f.ShowDialog()
+        End Using
     End Sub
 
     Private Sub mnuChangePass_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuChangePass.Click
-        Dim f As New ChangePass
-        f.ShowDialog()
+        Using f As New ChangePass
+            f.ShowDialog()
+        End Using
     End Sub
 
     Private Sub mnuProcesses_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuProcesses.Click
-        Dim f As New frmProcess
-        f.ShowDialog()
+        Using f As New frmProcess
+            f.ShowDialog()
+        End Using
     End Sub
 
     Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click

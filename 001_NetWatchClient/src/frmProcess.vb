@@ -26,12 +26,13 @@ Public Class frmProcess
             r = RunningParentProcesses(i)
             ' Lets the form process pending messages once per process while a long list is built.
             Application.DoEvents()
-            Name = r.ProcessName
             ProcessorTime = "0"
 
-            ' TotalProcessorTime throws for processes this account cannot query; the error is
-            ' swallowed and the "0" above stays, so the row is skipped.
+            ' ProcessName and TotalProcessorTime throw for processes that have exited or that this
+            ' account cannot query; the error is swallowed and the "0" above stays, so the row is
+            ' skipped.
             Try
+                Name = r.ProcessName
                 ProcessorTime = r.TotalProcessorTime.TotalMinutes
             Catch ex As Exception
 

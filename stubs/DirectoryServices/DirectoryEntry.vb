@@ -36,11 +36,16 @@ Namespace Global.System.DirectoryServices
             End Get
             Set(ByVal value As String)
                 m_path = If(value, "")
-                Dim rest As String = m_path
-                If rest.StartsWith("WinNT://", StringComparison.OrdinalIgnoreCase) Then rest = rest.Substring(8)
-                m_name = rest.Substring(rest.LastIndexOf("/") + 1)
+                m_name = Rest().Substring(Rest().LastIndexOf("/") + 1)
             End Set
         End Property
+
+        ''' <summary>The path without "WinNT://" and outer slashes: "domain" or "domain/computer".</summary>
+        Private Function Rest() As String
+            Dim r As String = m_path
+            If r.StartsWith("WinNT://", StringComparison.OrdinalIgnoreCase) Then r = r.Substring(8)
+            Return r.Trim("/"c)
+        End Function
 
         ''' <summary>The last part of the path: the domain, or the computer's host name.</summary>
         Public ReadOnly Property Name() As String
@@ -51,7 +56,7 @@ Namespace Global.System.DirectoryServices
 
         Public ReadOnly Property SchemaClassName() As String
             Get
-                Return If(m_path.Trim("/"c).Contains("/"), "Computer", "Domain")
+                Return If(Rest().Contains("/"), "Computer", "Domain")
             End Get
         End Property
 
