@@ -6,8 +6,9 @@ Imports NetWatchServer
 ''' Job 10: InvenTory for a client, opened as Server.ShowInventory opens it (InventoryCompName set,
 ''' then the form shown), over the inventory database and the WMI stand-in of this machine. A
 ''' remote computer's side is the client's own main window, run on a UI thread of its own and
-''' reached over this machine's address; ports 62011-62014. Message boxes and modal forms are
-''' answered through Ui on this thread's modal loops.
+''' reached over this machine's address; ports 62011-62014. Each test runs alone in a test run of
+''' its own (ServerApp.Alone), so that its message boxes and modal forms are answered by its own Ui
+''' on this thread's modal loops, and no other test's.
 ''' </summary>
 Public Class InventoryTests
     Implements IDisposable
@@ -16,11 +17,13 @@ Public Class InventoryTests
     Private Const Policy As String = "SOFTWARE\Microsoft\Windows\CurrentVersion\Policies\Explorer"
     Private ReadOnly fakes As New List(Of Process)
     Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "nw-inv-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly ui As New Ui()
+    Private ui As Ui
     ''' <summary>Modal forms answered, disposed at the end (Mono fails finalizing a form whose owner went first).</summary>
     Private ReadOnly dialogs As New List(Of Form)
 
-    Public Sub New()
+    ''' <summary>The state Server_Load leaves: the ports, the database, this computer's name and domain.</summary>
+    Private Sub Prepare()
+        ui = New Ui()
         Directory.CreateDirectory(dir)
         IncomingPort = IPort
         Connect()
@@ -41,7 +44,7 @@ Public Class InventoryTests
         For Each f As Form In dialogs
             f.Dispose()
         Next
-        ui.Dispose()
+        If ui IsNot Nothing Then ui.Dispose()
     End Sub
 
     ''' <summary>A running process with the given name: a copy of sleep.</summary>
@@ -100,6 +103,8 @@ Public Class InventoryTests
 
     <Fact>
     Public Sub Inventory_OfThisComputer_RefreshesViewsActsOnItsRowsPrintsAndExports()
+        If Not Alone("InventoryTests.Inventory_OfThisComputer_RefreshesViewsActsOnItsRowsPrintsAndExports") Then Return
+        Prepare()
         Dim me1 As String = m_local_computer_name
         Sql("insert into Process values(?,?,?,?,?,?)", m_local_domain_name, me1, "nwstale", "", "", "")
         Dim victim As Process = FakeProcess("nwinvkill")
@@ -185,6 +190,8 @@ Public Class InventoryTests
 
     <Fact>
     Public Sub Inventory_OfAnotherComputer_IsActedOnByItsClient()
+        If Not Alone("InventoryTests.Inventory_OfAnotherComputer_IsActedOnByItsClient") Then Return
+        Prepare()
         Using k As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\ObtaZo\Netwatch")
             k.SetValue("IPort", IPort.ToString())
             k.SetValue("OPort", "62012")
@@ -230,6 +237,8 @@ Public Class InventoryTests
 
     <Fact>
     Public Sub Refresh_OfAComputerThatDoesNotAnswer_KeepsItsInventory()
+        If Not Alone("InventoryTests.Refresh_OfAComputerThatDoesNotAnswer_KeepsItsInventory") Then Return
+        Prepare()
         ' The test address of the second computer (../shared/PLATFORM.md), not this machine's.
         Dim gone As String = "10.200.0.2"
         Sql("delete from Inventory where ComputerName=?", gone)
