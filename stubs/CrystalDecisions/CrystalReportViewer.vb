@@ -16,6 +16,7 @@ Namespace Windows.Forms
             m_grid.ReadOnly = True
             m_grid.AllowUserToAddRows = False
             m_grid.AllowUserToDeleteRows = False
+            m_grid.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
             m_grid.BackgroundColor = Color.White
             m_grid.Name = "ReportTable"
             Controls.Add(m_grid)
