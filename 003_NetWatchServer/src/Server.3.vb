@@ -464,7 +464,7 @@ Partial Public Class Server
 
                 msg = FILENAME & " is Recived" & vbNewLine & " And Saved In " & fileplace
                 MESS = msg
-                OutPutBox.Invoke(New ShowMessageCallback(AddressOf Me.ShowMessage), New Object() {MESS})
+                OutPutBox.Invoke(New ShowMessageCallback_Uno(AddressOf Me.ShowMessage_Uno), New Object() {MESS})
 
                 client.Close()
             End If

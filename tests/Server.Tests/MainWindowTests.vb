@@ -15,10 +15,10 @@ Public Class MainWindowTests
         Assert.Equal(Environment.MachineName, m_local_computer_name)
         Assert.Equal(System.Management.ThisMachine.DomainName(), m_local_domain_name)
         ' This computer and the other domain's computer are left out.
-        Assert.Equal({"localhost"}, LoadedList)
+        Assert.Equal({HostAddress().ToString()}, LoadedList)
         Assert.True(Listening())
         Using c As New TcpClient()
-            c.Connect(Dns.Resolve(Dns.GetHostName()).AddressList(0), FPort)
+            c.Connect(HostAddress(), FPort)
         End Using
         Assert.True(Directory.Exists(Path.GetDirectoryName(Received("x"))))
     End Sub
@@ -51,10 +51,11 @@ Public Class MainWindowTests
                           Return True
                       End Function
         Dim menu As MenuStrip = Ctl(Of MenuStrip)(ClientForm, "MenuStrip1")
-        ClientForm.BeginInvoke(New MethodInvoker(Sub() menu.Items.Find("mnuSendFile", True)(0).PerformClick()))
+        Dim item As ToolStripItem = menu.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.Cast(Of ToolStripItem)()).First(Function(i) i.Name = "mnuSendFile")
+        ClientForm.BeginInvoke(New MethodInvoker(Sub() item.PerformClick()))
         Dim name As String = Path.GetFileName(file)
-        Assert.True(Ui.WaitFor(Function() Output().Contains("File transfer session terminated OK"), 20), Output())
-        Assert.Contains(": is Sending File", Output())
+        Assert.True(Ui.WaitFor(Function() Output().Contains("File transfer session terminated OK"), 20), Output() & "|" & ServerApp.UI.Said() & "|" & ClientOutput())
+        Assert.True(Ui.WaitFor(Function() Output().Contains(" :  is Sending File"), 10), Output())
         Assert.Equal("inventory notes", IO.File.ReadAllText(Received(name)))
         Assert.True(Ui.WaitFor(Function() ClientOutput().Contains("Server: File Transfer Completed"), 20), ClientOutput())
     End Sub
@@ -64,12 +65,30 @@ Public Class MainWindowTests
         ServerApp.Start()
         OnUi(Sub() frmServer.tbl_btn_All_Active_Side.PerformClick())
         Assert.True(OnUi(Function() frmServer.activePanel.Visible AndAlso Not frmServer.lstAllClients.Visible))
-        ' The domain's computers but this one; here they all resolve to this machine, where the client answers.
+        ' The domain's computers but this one that answer: the hosts file's names of this machine
+        ' resolve to loopback, where a listener answers as the client's does.
         Dim expected As New List(Of String)
         For Each d As Object In Computers()
-            If d.Name <> m_local_computer_name Then expected.Add(d.Name)
+            If d.Name <> m_local_computer_name AndAlso IPAddress.IsLoopback(Dns.Resolve(d.Name).AddressList(0)) Then expected.Add(d.Name)
         Next
         Assert.NotEmpty(expected)
+        Dim answering As New TcpListener(IPAddress.Loopback, IPort)
+        answering.Start()
+        Dim t As New Thread(Sub()
+                                Try
+                                    While True
+                                        Using c As TcpClient = answering.AcceptTcpClient()
+                                            Dim line As String = New StreamReader(c.GetStream()).ReadLine()
+                                            Dim w As New StreamWriter(c.GetStream())
+                                            w.WriteLine(If(line = "###CONNECT###", "###OK###", "###NO###"))
+                                            w.Flush()
+                                        End Using
+                                    End While
+                                Catch ex As SocketException
+                                End Try
+                            End Sub)
+        t.IsBackground = True
+        t.Start()
         Dim browse As frmBrowse = Nothing
         ServerApp.UI.OnDialog = Function(f As Form)
                           If Not TypeOf f Is frmBrowse Then Return False
@@ -79,7 +98,8 @@ Public Class MainWindowTests
                       End Function
         Click(Sub() frmServer.tbl_btn_All_Brose_Side.PerformClick())
         Dim found As Func(Of List(Of String)) = Function() CType(browse.Invoke(Function() browse.dtgClient.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)).ToList()), List(Of String))
-        Assert.True(Ui.WaitFor(Function() browse IsNot Nothing AndAlso found().Count = expected.Count AndAlso ServerApp.UI.Said() = "Search Completed", 30))
+        Assert.True(Ui.WaitFor(Function() browse IsNot Nothing AndAlso found().Count = expected.Count AndAlso ServerApp.UI.Said() = "Search Completed", 30), ServerApp.UI.Said())
+        answering.Stop()
         Assert.Equal(expected.OrderBy(Function(x) x), found().OrderBy(Function(x) x))
         ' Tick the first and add it.
         browse.Invoke(New MethodInvoker(Sub()
@@ -89,7 +109,7 @@ Public Class MainWindowTests
         Dim added As String = found()(0)
         browse.BeginInvoke(New MethodInvoker(Sub() browse.Button1.PerformClick()))
         Assert.True(Ui.WaitFor(Function() Items(frmServer.lstAllClients).Contains(added), 10))
-        Assert.Equal(1, Sql("select * from AllComp where DomainName=@d and ComputerName=@c and IPAddress=@i", m_local_domain_name, added, "127.0.0.1").Rows.Count)
+        Assert.Equal(1, Sql("select * from AllComp where DomainName=@d and ComputerName=@c and IPAddress=@i", m_local_domain_name, added, Dns.Resolve(added).AddressList(0).ToString()).Rows.Count)
         Assert.True(OnUi(Function() frmServer.lstAllClients.Visible AndAlso Not frmServer.activePanel.Visible))
         OnUi(Sub() frmServer.tbl_btn_All_Comp_Side.PerformClick())
         Assert.True(OnUi(Function() frmServer.lstAllClients.Visible AndAlso Not frmServer.tblFile.Enabled))
@@ -110,6 +130,9 @@ Public Class MainWindowTests
             Assert.Equal(m_local_domain_name, CStr(r(0)))
             Assert.Equal(Dns.GetHostEntry(CStr(r(1))).AddressList(0).ToString(), CStr(r(2)))
         Next
+        ' The list the other tests use.
+        Seed()
+        OnUi(Sub() GetType(Server).GetMethod("FillComputerList", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmServer, Nothing))
     End Sub
 
     <Fact>
@@ -162,7 +185,7 @@ Public Class MainWindowTests
         Assert.True(Ui.WaitFor(Function() shown IsNot Nothing, 10))
         Assert.Equal(String.Format("Tcp Incoming Port: {0} Tcp Outgoing Port: {1} Tcp File Transfer Port: {2} Tcp Desktop Transfer  Port: {3}", IPort, OPort, FPort, DPort), shown)
 
-        Dim free As Integer() = {FreePort(), FreePort(), FreePort(), FreePort()}
+        Dim free As Integer() = FreePorts(4)
         Dim save = Sub(i As Object, o As Object, f As Object, d As Object, answers As Integer)
                        Dim before As Integer = ServerApp.UI.Messages.Count
                        settings.Invoke(New MethodInvoker(Sub()
@@ -201,9 +224,10 @@ Public Class LoadAloneTests
     <Fact>
     Public Sub Load_WithTheFilePortTaken_SaysSo_ShowsTheDemo_AndTheListenerReceivesAnAnnouncedFile()
         If Not ServerApp.Alone("LoadAloneTests.Load_WithTheFilePortTaken_SaysSo_ShowsTheDemo_AndTheListenerReceivesAnAnnouncedFile") Then Return
-        Dim o As Integer = FreePort(), f As Integer = FreePort()
-        SetPorts(FreePort(), o, f, FreePort())
-        Dim host As IPAddress = Dns.Resolve(Dns.GetHostName()).AddressList(0)
+        Dim ports As Integer() = FreePorts(4)
+        Dim o As Integer = ports(1), f As Integer = ports(2)
+        SetPorts(ports(0), o, f, ports(3))
+        Dim host As IPAddress = HostAddress()
         Dim taken As New TcpListener(host, f)
         taken.Start()
         demo = "Y"
@@ -222,21 +246,22 @@ Public Class LoadAloneTests
         t.SetApartmentState(ApartmentState.STA)
         t.IsBackground = True
         t.Start()
-        Assert.True(Ui.WaitFor(Function() frmServer IsNot Nothing AndAlso frmServer.IsHandleCreated AndAlso Listening() AndAlso demoShown, 30))
+        Assert.True(Ui.WaitFor(Function() frmServer IsNot Nothing AndAlso frmServer.IsHandleCreated AndAlso Listening() AndAlso demoShown, 30), ServerApp.UI.Said())
         Assert.Equal("File Transfer Port is Already in Use!", ServerApp.UI.Said())
         taken.Stop()
 
         Assert.Equal("###OK###", Ask("###FILE###report.txt###", o))
         Dim data As Byte() = Text.Encoding.ASCII.GetBytes("twelve bytes")
-        Dim c As New TcpClient()
+        Dim c As TcpClient = Nothing
         Assert.True(Ui.WaitFor(Function()
                                    Try
+                                       c = New TcpClient()
                                        c.Connect(host, f)
                                        Return True
                                    Catch ex As SocketException
                                        Return False
                                    End Try
-                               End Function, 10))
+                               End Function, 10), ServerApp.UI.Said())
         Using w As New BinaryWriter(c.GetStream())
             w.Write(CLng(data.Length))
             w.Write(data)

@@ -39,6 +39,9 @@ Friend Module ServerApp
             started = True
             SetPorts(IPort, OPort, FPort, DPort)
             File.Delete(DataFile())
+            Connect()
+            cn.Open()
+            cn.Close()
             Seed()
             ' A demo licence, as Splash finds it: five clients.
             Noc = 5
@@ -106,14 +109,20 @@ Friend Module ServerApp
         Return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Netwatch.mdb")
     End Function
 
-    ''' <summary>The computer list before the server starts: this computer, another one, and one of another domain.</summary>
-    Private Sub Seed()
-        Connect()
-        cn.Open()
-        cn.Close()
+    ''' <summary>This machine's first address, where the server and the client listen.</summary>
+    Public Function HostAddress() As IPAddress
+        Return Dns.Resolve(Dns.GetHostName()).AddressList(0)
+    End Function
+
+    ''' <summary>
+    ''' The computer list: this computer, the client named by its address (the name of another
+    ''' computer that reaches it on this machine), and a computer of another domain.
+    ''' </summary>
+    Public Sub Seed()
         Dim domain As String = System.Management.ThisMachine.DomainName()
-        Sql("insert into AllComp values(@d,@c,@i)", domain, Environment.MachineName, "127.0.0.1")
-        Sql("insert into AllComp values(@d,@c,@i)", domain, "localhost", "127.0.0.1")
+        Sql("delete from AllComp")
+        Sql("insert into AllComp values(@d,@c,@i)", domain, Environment.MachineName, HostAddress().ToString())
+        Sql("insert into AllComp values(@d,@c,@i)", domain, HostAddress().ToString(), HostAddress().ToString())
         Sql("insert into AllComp values(@d,@c,@i)", "OTHERDOMAIN", "faraway", "10.200.0.9")
     End Sub
 
@@ -166,7 +175,7 @@ Friend Module ServerApp
     ''' <summary>Sends one line to the server's listener as a client does and returns its answer.</summary>
     Public Function Ask(ByVal line As String, Optional ByVal port As Integer = OPort) As String
         Using c As New TcpClient()
-            c.Connect(Dns.Resolve(Dns.GetHostName()).AddressList(0), port)
+            c.Connect(HostAddress(), port)
             c.ReceiveTimeout = 10000
             Dim s As NetworkStream = c.GetStream()
             Dim w As New StreamWriter(s)
@@ -201,12 +210,20 @@ Friend Module ServerApp
         Return False
     End Function
 
-    ''' <summary>A port that is free now, for a run of its own.</summary>
+    ''' <summary>A port that is free now.</summary>
     Public Function FreePort() As Integer
-        Dim l As New TcpListener(Dns.Resolve(Dns.GetHostName()).AddressList(0), 0)
-        l.Start()
-        Dim p As Integer = CType(l.LocalEndpoint, IPEndPoint).Port
-        l.Stop()
-        Return p
+        Return FreePorts(1)(0)
+    End Function
+
+    ''' <summary>Ports that are free now, all different, for a run of its own.</summary>
+    Public Function FreePorts(ByVal count As Integer) As Integer()
+        Dim held As New List(Of TcpListener)
+        For i As Integer = 1 To count
+            held.Add(New TcpListener(HostAddress(), 0))
+            held(held.Count - 1).Start()
+        Next
+        Dim ports As Integer() = held.Select(Function(l) CType(l.LocalEndpoint, IPEndPoint).Port).ToArray()
+        held.ForEach(Sub(l) l.Stop())
+        Return ports
     End Function
 End Module
