@@ -48,6 +48,6 @@ Public Module Connection
     ''' program; it is left closed.
     ''' </summary>
     Public Sub Connect()
-        cn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Netwatch.mdb"))
+        cn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & IO.Path.Combine(IO.Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().Location), "Netwatch.mdb"))
     End Sub
 End Module

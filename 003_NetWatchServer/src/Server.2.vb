@@ -35,8 +35,9 @@ Partial Public Class Server
         End Try
         Timer1.Enabled = False
         ' Application.Exit closes every open form and ends the message loops, so the process ends
-        ' even when other forms are still open.
-        Application.Exit()
+        ' even when other forms are still open. It closes this form again, and Mono's Exit, unlike
+        ' the framework's, runs again when called from the closing it started.
+        If e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
 
     End Sub
 

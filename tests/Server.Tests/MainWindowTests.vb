@@ -123,7 +123,8 @@ Public Class MainWindowTests
             names.Add(d.Name)
         Next
         Click(Sub() frmServer.BrowseToolStripMenuItem.PerformClick())
-        Assert.True(Ui.WaitFor(Function() Items(frmServer.lstAllClients).Count = names.Count - 1 AndAlso Not Items(frmServer.lstAllClients).Contains("localhost"), 30))
+        Dim others As List(Of String) = names.Where(Function(n) n <> m_local_computer_name).OrderBy(Function(n) n).ToList()
+        Assert.True(Ui.WaitFor(Function() Items(frmServer.lstAllClients).OrderBy(Function(n) n).SequenceEqual(others), 30))
         Dim rows As DataTable = Sql("select * from AllComp")
         Assert.Equal(names.OrderBy(Function(x) x), rows.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(1))).OrderBy(Function(x) x))
         For Each r As DataRow In rows.Rows
@@ -154,11 +155,13 @@ Public Class MainWindowTests
         OnUi(Sub() frmServer.lstActive.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = name).Selected = True)
         Dim commands As New Dictionary(Of ToolStripMenuItem, String) From {
             {frmServer.LogOffToolStripMenuItem, "-l"}, {frmServer.RestartToolStripMenuItem, "-r"}, {frmServer.ShutDownToolStripMenuItem, "-s"}}
+        Assert.True(Ui.WaitFor(Function() ServerApp.UI.Messages.Count = 1, 10))
         For Each c In commands
+            Dim before As Integer = ServerApp.UI.Messages.Count
             OnUi(Sub() c.Key.PerformClick())
             Assert.True(Ui.WaitFor(Function() File.Exists(ShutdownLog) AndAlso File.ReadAllText(ShutdownLog).Contains("shutdown " & c.Value), 20), c.Value)
+            Assert.True(Ui.WaitFor(Function() ServerApp.UI.Messages.Count = before + 1, 10))
         Next
-        Assert.True(Ui.WaitFor(Function() ServerApp.UI.Messages.Count = 4, 10))
         Assert.Equal("Operation Performed!!! | Operation Performed!!! | Operation Performed!!! | Operation Performed!!!", ServerApp.UI.Said())
     End Sub
 
@@ -205,7 +208,7 @@ Public Class MainWindowTests
         save(free(0), free(1), free(2), free(3), 2)
         Try
             Assert.Equal("Please Enter Incoming Port | Please provide Unique Port | This Tcp Outgoing Port Is already Using By Program!Please Specify Another | Successfully Settings Saved | This Program Needs To Restart to Implement The Port!Restart Now", ServerApp.UI.Said())
-            Assert.True(Ui.WaitFor(Function() Not CBool(settings.Invoke(Function() settings.Visible)), 10))
+            Assert.True(Ui.WaitFor(Function() settings.IsDisposed OrElse Not settings.Visible, 10))
             Using k As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\ObtaZo\Netwatch")
                 Assert.Equal(free.Select(Function(p) CStr(p)), {"IPort", "OPort", "file", "desk"}.Select(Function(n) CStr(k.GetValue(n))))
             End Using

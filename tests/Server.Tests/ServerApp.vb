@@ -7,7 +7,9 @@
 ''' the server's thread answers the message boxes and modal forms of both.
 ''' </summary>
 Friend Module ServerApp
-    Public Const IPort As Integer = 62001, OPort As Integer = 62002, FPort As Integer = 62003, DPort As Integer = 62004
+    ''' <summary>62001-62004; NW_SERVER_PORTS (the first of four) moves them for a run beside another one.</summary>
+    Public ReadOnly IPort As Integer = CInt(If(Environment.GetEnvironmentVariable("NW_SERVER_PORTS"), "62001"))
+    Public ReadOnly OPort As Integer = IPort + 1, FPort As Integer = IPort + 2, DPort As Integer = IPort + 3
     Public UI As Ui
     Public ClientForm As Form
     ''' <summary>The ports and the computer list the main window had once loaded.</summary>
@@ -17,11 +19,16 @@ Friend Module ServerApp
     Private started As Boolean
 
     Public Function Root() As String
-        Dim dir As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim dir As String = Here()
         While Not Directory.Exists(Path.Combine(dir, "stubs"))
             dir = Path.GetDirectoryName(dir.TrimEnd("/"c))
         End While
         Return dir
+    End Function
+
+    ''' <summary>The folder of the test assembly.</summary>
+    Public Function Here() As String
+        Return Path.GetDirectoryName(GetType(ServerApp).Assembly.Location)
     End Function
 
     Public Sub SetPorts(ByVal i As Integer, ByVal o As Integer, ByVal f As Integer, ByVal d As Integer)
@@ -68,6 +75,9 @@ Friend Module ServerApp
             c.Start()
             Assert.True(Ui.WaitFor(Function() ClientGlobal("frmcleint") IsNot Nothing AndAlso CBool(ClientGlobal("listening")), 30))
             ClientForm = CType(ClientGlobal("frmcleint"), Form)
+            AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() _exit(Environment.ExitCode)
+            ' The listener's thread would keep the run's process alive once the tests are done.
+            CType(GetType(Server).GetField("tr", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frmServer), Thread).IsBackground = True
             Assert.True(Ui.WaitFor(Function() ServerApp.UI.Said().Contains("File Transfer Port is Already in Use!"), 10))
         End If
         ' Other tests of this run may have pointed the shared state at their own windows.
@@ -101,12 +111,20 @@ Friend Module ServerApp
         Return b.DrComputer.Children
     End Function
 
+    ''' <summary>
+    ''' Ends the run's process once the runner is done, without finalizing the windows: Mono would
+    ''' dispose the closed dialogs after their owner windows, which throws on the finalizer thread.
+    ''' </summary>
+    <Runtime.InteropServices.DllImport("libc")>
+    Private Sub _exit(ByVal status As Integer)
+    End Sub
+
     Public Function Listening() As Boolean
         Return CBool(GetType(Server).GetField("listening", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frmServer))
     End Function
 
     Public Function DataFile() As String
-        Return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Netwatch.mdb")
+        Return Path.Combine(Path.GetDirectoryName(GetType(Server).Assembly.Location), "Netwatch.mdb")
     End Function
 
     ''' <summary>This machine's first address, where the server and the client listen.</summary>
@@ -173,7 +191,11 @@ Friend Module ServerApp
     End Function
 
     ''' <summary>Sends one line to the server's listener as a client does and returns its answer.</summary>
-    Public Function Ask(ByVal line As String, Optional ByVal port As Integer = OPort) As String
+    Public Function Ask(ByVal line As String) As String
+        Return Ask(line, OPort)
+    End Function
+
+    Public Function Ask(ByVal line As String, ByVal port As Integer) As String
         Using c As New TcpClient()
             c.Connect(HostAddress(), port)
             c.ReceiveTimeout = 10000

@@ -37,7 +37,10 @@ Public Class StartTests
 
     <Fact>
     Public Sub Register_ChecksEachField_AndTheLicenceServiceRefuses()
-        Using ui As New Ui(), r As New Registration
+        ' One Ui answers the boxes of the whole run: the main window's, started here if not yet.
+        ServerApp.Start()
+        Dim ui As Ui = ServerApp.UI
+        Using r As New Registration
             r.Show()
             Dim register = Sub(key As String, name As String, company As String, mail As String)
                                r.txtkey.Text = key
