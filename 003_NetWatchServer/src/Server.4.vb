@@ -101,6 +101,10 @@ Partial Public Class Server
         MsgBool = False
     End Sub
 
+    ''' <summary>
+    ''' The file goes on a thread of its own, as the commands do, so the window goes on answering
+    ''' while it is sent; the Messages box then says so.
+    ''' </summary>
     Private Sub tsmSendFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmSendFile.Click, tblFile.Click
         If Me.lstActive.SelectedItems.Count > 0 Then
             Dim host As String = lstActive.SelectedItems(0).Text
@@ -109,12 +113,15 @@ Partial Public Class Server
             If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Dim AllFiles(0) As String
                 AllFiles(0) = dlg.FileName
-                Try
-                    Uno_CLIENT.SendFiles(host, FilePort, AllFiles)
-                    OutPutBox.Text = OutPutBox.Text & vbNewLine & "File " & dlg.FileName & " Sent To " & host
-                Catch ex As Exception
-                    MsgBox(ex.Message)
-                End Try
+                Dim send As New Threading.Thread(Sub()
+                                                     Try
+                                                         Uno_CLIENT.SendFiles(host, FilePort, AllFiles)
+                                                         OutPutBox.Invoke(New ShowMessageCallback_Uno(AddressOf Me.ShowMessage_Uno), New Object() {"File " & AllFiles(0) & " Sent To " & host})
+                                                     Catch ex As Exception
+                                                         MsgBox(ex.Message)
+                                                     End Try
+                                                 End Sub)
+                send.Start()
             End If
         End If
     End Sub
@@ -253,12 +260,19 @@ Partial Public Class Server
     End Sub
 
     ''' <summary>
-    ''' Opens the maker's page, the address that the status bar shows after ":-", in the browser.
+    ''' Opens the maker's page, the address that the status bar shows after ":-", in the browser
+    ''' (on Unix through xdg-open, which Mono's shell execute does not reach).
     ''' </summary>
     Private Sub BuyNowToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BuyNowToolStripMenuItem.Click
-        Dim text As String = ToolStripStatusLabel1.Text
+        Dim url As String = ToolStripStatusLabel1.Text.Substring(ToolStripStatusLabel1.Text.IndexOf(":-") + 2)
         Try
-            Process.Start(text.Substring(text.IndexOf(":-") + 2))
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                Dim info As New ProcessStartInfo("xdg-open", url)
+                info.UseShellExecute = False
+                Process.Start(info)
+            Else
+                Process.Start(url)
+            End If
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
