@@ -12,6 +12,7 @@ Friend Module ClientApp
     Public Boxes As Ui
     Public ReadOnly ShutdownLog As String = Path.Combine(Path.GetTempPath(), "nw-client-shutdown-" & Guid.NewGuid().ToString("N") & ".log")
     Private started As Boolean
+    Private uiThread As Thread
 
     Public Function Root() As String
         Dim dir As String = AppDomain.CurrentDomain.BaseDirectory
@@ -32,12 +33,20 @@ Friend Module ClientApp
         End Using
         Environment.SetEnvironmentVariable("PATH", Path.Combine(Root(), "stubs", "shutdown") & ":" & Environment.GetEnvironmentVariable("PATH"))
         Environment.SetEnvironmentVariable("NETWATCH_SHUTDOWN_LOG", ShutdownLog)
-        Dim t As New Thread(Sub() Application.Run(New Splash))
-        t.SetApartmentState(ApartmentState.STA)
-        t.IsBackground = True
-        t.Start()
+        uiThread = New Thread(Sub() Application.Run(New Splash))
+        uiThread.SetApartmentState(ApartmentState.STA)
+        uiThread.IsBackground = True
+        uiThread.Start()
         Assert.True(Ui.WaitFor(Function() frmcleint IsNot Nothing AndAlso frmcleint.IsHandleCreated AndAlso listening, 20))
         Boxes = OnUi(Function() New Ui())
+    End Sub
+
+    ' Closes the main window as the user does, which ends the UI thread: a thread left waiting
+    ' for X events would hold up the unloading of the tests' domain.
+    Public Sub [Stop]()
+        If uiThread Is Nothing Then Return
+        Post(Sub() frmcleint.Close())
+        uiThread.Join(10000)
     End Sub
 
     Public Function OnUi(Of T)(ByVal f As Func(Of T)) As T
@@ -46,6 +55,11 @@ Friend Module ClientApp
 
     Public Sub OnUi(ByVal a As Action)
         frmcleint.Invoke(a)
+    End Sub
+
+    ''' <summary>Runs a on the UI thread later: a message box shown from Invoke may go unanswered.</summary>
+    Public Sub Post(ByVal a As Action)
+        frmcleint.BeginInvoke(New MethodInvoker(Sub() a()))
     End Sub
 
     ''' <summary>This machine's first address, where the client and the server listen.</summary>
@@ -84,7 +98,7 @@ Friend Module ClientApp
                                                           End Sub))
                           Return True
                       End Function
-        frmcleint.BeginInvoke(New MethodInvoker(Sub() menuItem(frmcleint).PerformClick()))
+        Post(Sub() menuItem(frmcleint).PerformClick())
         Assert.True(Ui.WaitFor(Function() found IsNot Nothing, 20), "no " & GetType(T).Name)
         Return found
     End Function

@@ -7,9 +7,22 @@ Imports NetWatchClient.ClientApp
 ''' Command (the server's one-line commands on IncomingPort).
 ''' </summary>
 Public Class ClientTests
+    Implements IClassFixture(Of ClientTests.Run)
 
-    Public Sub New()
-        ClientApp.Start()
+    ''' <summary>Starts the client before the tests and closes it after them all.</summary>
+    Public Class Run
+        Implements IDisposable
+
+        Public Sub New()
+            ClientApp.Start()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            ClientApp.Stop()
+        End Sub
+    End Class
+
+    Public Sub New(ByVal run As Run)
         ConnectedToServer = False
         ServerName = Nothing
         Boxes.OnDialog = Nothing
@@ -122,12 +135,12 @@ Public Class ClientTests
     Public Sub Message_GoesToTheServer()
         Using server As New FakeServer
             OnUi(Sub() frmcleint.txtMessage.Text = "")
-            OnUi(Sub() frmcleint.btnSend.PerformClick())
+            Post(Sub() frmcleint.btnSend.PerformClick())
             Assert.True(Said("Please Enter a Message"))
             Assert.False(server.Heard("###MSG###"))
 
             OnUi(Sub() frmcleint.txtMessage.Text = "hello server")
-            OnUi(Sub() frmcleint.btnSend.PerformClick())
+            Post(Sub() frmcleint.btnSend.PerformClick())
             Dim line As String = "###MSG###" & Environment.MachineName & ": hello server###"
             Assert.True(Ui.WaitFor(Function() server.Heard(line)), Boxes.Said() & " | heard: " & String.Join(", ", server.Lines))
             Assert.True(Ui.WaitFor(Function() Output().Contains(Environment.MachineName & ": hello server")))
@@ -268,7 +281,7 @@ Public Class ClientTests
                                              Return False
                                          End Function)
             Assert.True(listed)
-            OnUi(Sub() f.KillToolStripMenuItem.PerformClick())
+            Post(Sub() f.KillToolStripMenuItem.PerformClick())
             Assert.True(Ui.WaitFor(gone, 5))
             Assert.True(Said("Are You Sure Want to Kill This Process"))
             CloseDialog(f)
