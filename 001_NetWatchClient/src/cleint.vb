@@ -10,7 +10,7 @@ Public Class cleint
     Private WithEvents Server1 As UNOLibs.Net.ServerClass
     Private listener As TcpListener
     Private tr As Threading.Thread
-    Private closing As Boolean = False
+    Private exiting As Boolean = False
     Private Delegate Sub ShowMessageCallback(ByVal text As String)
 
     Private Sub cleint_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -45,8 +45,8 @@ Public Class cleint
 
     Private Sub cleint_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Application.Exit closes this form again under Mono.
-        If closing Then Return
-        closing = True
+        If exiting Then Return
+        exiting = True
         listening = False
         If listener IsNot Nothing Then listener.Stop()
         Application.Exit()

@@ -1,5 +1,4 @@
 Imports NetWatchClient
-Imports NetWatchClient.ClientApp
 
 ''' <summary>
 ''' One test a job of the client, through its own windows as the program joins them; the server's
@@ -76,6 +75,8 @@ Public Class ClientTests
                 Assert.True(Ui.WaitFor(Function() Answers(61005), 40))
             Finally
                 p.Kill()
+                p.WaitForExit(5000)
+                Directory.Delete(home, True)
             End Try
         End Using
     End Sub
