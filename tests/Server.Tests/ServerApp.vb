@@ -75,7 +75,7 @@ Friend Module ServerApp
             c.Start()
             Assert.True(Ui.WaitFor(Function() ClientGlobal("frmcleint") IsNot Nothing AndAlso CBool(ClientGlobal("listening")), 30))
             ClientForm = CType(ClientGlobal("frmcleint"), Form)
-            AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() _exit(Environment.ExitCode)
+            EndWithoutFinalizing()
             ' The listener's thread would keep the run's process alive once the tests are done.
             CType(GetType(Server).GetField("tr", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frmServer), Thread).IsBackground = True
             Assert.True(Ui.WaitFor(Function() ServerApp.UI.Said().Contains("File Transfer Port is Already in Use!"), 10))
@@ -115,6 +115,14 @@ Friend Module ServerApp
     ''' Ends the run's process once the runner is done, without finalizing the windows: Mono would
     ''' dispose the closed dialogs after their owner windows, which throws on the finalizer thread.
     ''' </summary>
+    Private ending As Boolean
+
+    Public Sub EndWithoutFinalizing()
+        If ending Then Return
+        ending = True
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() _exit(Environment.ExitCode)
+    End Sub
+
     <Runtime.InteropServices.DllImport("libc")>
     Private Sub _exit(ByVal status As Integer)
     End Sub
@@ -214,7 +222,10 @@ Friend Module ServerApp
     ''' their process.
     ''' </summary>
     Public Function Alone(ByVal test As String) As Boolean
-        If Environment.GetEnvironmentVariable("NW_ALONE") = test Then Return True
+        If Environment.GetEnvironmentVariable("NW_ALONE") = test Then
+            EndWithoutFinalizing()
+            Return True
+        End If
         Dim home As String = Path.Combine(Path.GetTempPath(), "nw-alone-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(home)
         Dim runner As String = Environment.GetCommandLineArgs()(0)
