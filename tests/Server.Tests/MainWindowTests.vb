@@ -66,29 +66,31 @@ Public Class MainWindowTests
         OnUi(Sub() frmServer.tbl_btn_All_Active_Side.PerformClick())
         Assert.True(OnUi(Function() frmServer.activePanel.Visible AndAlso Not frmServer.lstAllClients.Visible))
         ' The domain's computers but this one that answer: the hosts file's names of this machine
-        ' resolve to loopback, where a listener answers as the client's does.
+        ' resolve to loopback, where the client listens, or else a listener that answers as it does.
         Dim expected As New List(Of String)
         For Each d As Object In Computers()
             If d.Name <> m_local_computer_name AndAlso IPAddress.IsLoopback(Dns.Resolve(d.Name).AddressList(0)) Then expected.Add(d.Name)
         Next
         Assert.NotEmpty(expected)
         Dim answering As New TcpListener(IPAddress.Loopback, IPort)
-        answering.Start()
-        Dim t As New Thread(Sub()
-                                Try
-                                    While True
-                                        Using c As TcpClient = answering.AcceptTcpClient()
-                                            Dim line As String = New StreamReader(c.GetStream()).ReadLine()
-                                            Dim w As New StreamWriter(c.GetStream())
-                                            w.WriteLine(If(line = "###CONNECT###", "###OK###", "###NO###"))
-                                            w.Flush()
-                                        End Using
-                                    End While
-                                Catch ex As SocketException
-                                End Try
-                            End Sub)
-        t.IsBackground = True
-        t.Start()
+        If Not IPAddress.IsLoopback(HostAddress()) Then
+            answering.Start()
+            Dim t As New Thread(Sub()
+                                    Try
+                                        While True
+                                            Using c As TcpClient = answering.AcceptTcpClient()
+                                                Dim line As String = New StreamReader(c.GetStream()).ReadLine()
+                                                Dim w As New StreamWriter(c.GetStream())
+                                                w.WriteLine(If(line = "###CONNECT###", "###OK###", "###NO###"))
+                                                w.Flush()
+                                            End Using
+                                        End While
+                                    Catch ex As SocketException
+                                    End Try
+                                End Sub)
+            t.IsBackground = True
+            t.Start()
+        End If
         Dim browse As frmBrowse = Nothing
         ServerApp.UI.OnDialog = Function(f As Form)
                           If Not TypeOf f Is frmBrowse Then Return False
