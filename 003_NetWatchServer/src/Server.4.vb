@@ -12,14 +12,16 @@ Partial Public Class Server
     ''' SearchComputer rebuilds AllComp and closes itself; the computer list is then read again.
     ''' </summary>
     Private Sub BrowseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BrowseToolStripMenuItem.Click
-        Dim s As New SearchComputer
-        s.ShowDialog()
+        Using s As New SearchComputer
+            s.ShowDialog()
+        End Using
         FillComputerList()
     End Sub
 
     Private Sub ConfigureToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConfigureToolStripMenuItem.Click, tbl_btn_Config.Click
-        Dim s As New Settings
-        s.ShowDialog()
+        Using s As New Settings
+            s.ShowDialog()
+        End Using
     End Sub
 
     ''' <summary>
@@ -108,21 +110,22 @@ Partial Public Class Server
     Private Sub tsmSendFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmSendFile.Click, tblFile.Click
         If Me.lstActive.SelectedItems.Count > 0 Then
             Dim host As String = lstActive.SelectedItems(0).Text
-            Dim dlg As New OpenFileDialog
-            dlg.Filter = "All files (*.*)|*.*"
-            If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim AllFiles(0) As String
-                AllFiles(0) = dlg.FileName
-                Dim send As New Threading.Thread(Sub()
-                                                     Try
-                                                         Uno_CLIENT.SendFiles(host, FilePort, AllFiles)
-                                                         OutPutBox.Invoke(New ShowMessageCallback_Uno(AddressOf Me.ShowMessage_Uno), New Object() {"File " & AllFiles(0) & " Sent To " & host})
-                                                     Catch ex As Exception
-                                                         MsgBox(ex.Message)
-                                                     End Try
-                                                 End Sub)
-                send.Start()
-            End If
+            Using dlg As New OpenFileDialog
+                dlg.Filter = "All files (*.*)|*.*"
+                If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    Dim AllFiles(0) As String
+                    AllFiles(0) = dlg.FileName
+                    Dim send As New Threading.Thread(Sub()
+                                                         Try
+                                                             Uno_CLIENT.SendFiles(host, FilePort, AllFiles)
+                                                             OutPutBox.Invoke(New ShowMessageCallback_Uno(AddressOf Me.ShowMessage_Uno), New Object() {"File " & AllFiles(0) & " Sent To " & host})
+                                                         Catch ex As Exception
+                                                             MsgBox(ex.Message)
+                                                         End Try
+                                                     End Sub)
+                    send.Start()
+                End If
+            End Using
         End If
     End Sub
 
@@ -133,11 +136,12 @@ Partial Public Class Server
     Private Sub ShowInventory(ByVal software As Boolean)
         If Me.lstActive.SelectedItems.Count > 0 Then
             InventoryCompName = lstActive.SelectedItems(0).Text
-            Dim inv As New InvenTory
-            If software Then
-                AddHandler inv.Shown, Sub() inv.Button4.PerformClick()
-            End If
-            inv.ShowDialog()
+            Using inv As New InvenTory
+                If software Then
+                    AddHandler inv.Shown, Sub() inv.Button4.PerformClick()
+                End If
+                inv.ShowDialog()
+            End Using
         End If
     End Sub
 
@@ -247,8 +251,9 @@ Partial Public Class Server
     End Sub
 
     Private Sub RegisterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RegisterToolStripMenuItem.Click
-        Dim r As New Registration
-        r.ShowDialog()
+        Using r As New Registration
+            r.ShowDialog()
+        End Using
     End Sub
 
     ''' <summary>

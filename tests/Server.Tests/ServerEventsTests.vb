@@ -348,22 +348,22 @@ Public Class ServerExitTests
     Public Sub Exit_ClosesTheMainWindow_AndEndsTheProgram()
         If Not ServerApp.Alone("ServerExitTests.Exit_ClosesTheMainWindow_AndEndsTheProgram") Then Return
         SetPorts(FreePort(), FreePort(), FreePort(), FreePort())
-        Dim other As Form = Nothing
+        ' The program's main form, hidden once the main window is shown, as Splash is.
+        Dim splash As Form = Nothing
         Dim t As New Thread(Sub()
                                 Using u As New Ui()
+                                    splash = New Form
                                     frmServer = New Server
                                     frmServer.Show()
-                                    other = New Form
-                                    other.Show()
-                                    Application.Run()
+                                    Application.Run(splash)
                                 End Using
                             End Sub)
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
-        Assert.True(Ui.WaitFor(Function() other IsNot Nothing AndAlso other.IsHandleCreated, 30))
+        Assert.True(Ui.WaitFor(Function() frmServer IsNot Nothing AndAlso frmServer.IsHandleCreated AndAlso frmServer.Visible, 30))
         frmServer.BeginInvoke(New MethodInvoker(Sub() frmServer.ExitToolStripMenuItem.PerformClick()))
-        ' Application.Exit closed every form and ended the message loop.
+        ' Application.Exit closed the main form too, which ends the program's message loop.
         Assert.True(t.Join(30000))
-        Assert.True(frmServer.IsDisposed AndAlso other.IsDisposed)
+        Assert.True(frmServer.IsDisposed AndAlso splash.IsDisposed)
     End Sub
 End Class
