@@ -10,6 +10,8 @@ failed=0
 for proj in tests/*/*.Tests.vbproj; do
   dotnet build "$proj" -c Release -nologo -v q || { echo "build failed: $proj"; exit 1; }
 done
+# The tests run in a network namespace of their own with loopback alone, so that this machine's
+# host name resolves to 127.0.0.1 and no test traffic reaches another interface's address.
 isolated() {
   if unshare --net true 2>/dev/null; then
     unshare --net sh -c 'ip link set lo up && exec "$@"' sh "$@"
@@ -17,20 +19,31 @@ isolated() {
     "$@"
   fi
 }
+# Each test class runs in a process of its own (the programs' windows and shared state live for a
+# whole process), bounded in time. Mono's X11 driver can hang or crash a process that drives
+# windows from several threads (seen here): such a run, one with no summary, is tried once more.
 for proj in tests/*/*.Tests.vbproj; do
+  dir=$(dirname "$proj")
   name=$(basename "$proj" .vbproj)
-  dll="$(dirname "$proj")/bin/Release/net48/$name.dll"
-  out=$(mktemp)
-  # The tests run in a network namespace of their own with loopback alone, so that this machine's
-  # host name resolves to 127.0.0.1 and no test traffic reaches another interface's address.
-  isolated mono "$runner" "$dll" -parallel none -noshadow 2>&1 | tee "$out"
-  [ "${PIPESTATUS[0]}" -eq 0 ] || status=1
-  line=$(grep -E "^ *$name +Total: " "$out" | tail -1)
-  t=$(sed -E 's/.*Total: ([0-9]+).*/\1/' <<<"$line"); f=$(sed -E 's/.*Failed: ([0-9]+).*/\1/' <<<"$line")
-  e=$(sed -E 's/.*Errors: ([0-9]+).*/\1/' <<<"$line"); s=$(sed -E 's/.*Skipped: ([0-9]+).*/\1/' <<<"$line")
-  if [ -z "$line" ]; then status=1; failed=$((failed + 1)); else
-    passed=$((passed + t - f - s)); failed=$((failed + f + e)); fi
-  rm -f "$out"
+  ns=$(sed -n 's:.*<RootNamespace>\(.*\)</RootNamespace>.*:\1:p' "$proj")
+  dll="$dir/bin/Release/net48/$name.dll"
+  classes=$(awk '/^(Public|Friend) Class /{c=$3} /<Fact/{if(c!="")print c}' "$dir"/*.vb | sort -u)
+  for class in $classes; do
+    for try in 1 2; do
+      out=$(mktemp)
+      timeout -k 10 300 bash -c "$(declare -f isolated); isolated mono '$runner' '$dll' -class '$ns.$class' -parallel none -noshadow" 2>&1 | tee "$out"
+      rc=${PIPESTATUS[0]}
+      line=$(grep -E "^ *$name +Total: " "$out" | tail -1)
+      rm -f "$out"
+      [ -n "$line" ] && break
+      echo "$ns.$class: no summary (exit $rc)$([ $try = 1 ] && echo ', trying once more')"
+    done
+    if [ -z "$line" ]; then status=1; failed=$((failed + 1)); continue; fi
+    [ "$rc" -eq 0 ] || status=1
+    t=$(sed -E 's/.*Total: ([0-9]+).*/\1/' <<<"$line"); f=$(sed -E 's/.*Failed: ([0-9]+).*/\1/' <<<"$line")
+    e=$(sed -E 's/.*Errors: ([0-9]+).*/\1/' <<<"$line"); s=$(sed -E 's/.*Skipped: ([0-9]+).*/\1/' <<<"$line")
+    passed=$((passed + t - f - s)); failed=$((failed + f + e))
+  done
 done
 echo "$passed passed, $failed failed"
 exit $status

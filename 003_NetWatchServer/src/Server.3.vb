@@ -342,12 +342,11 @@ Partial Public Class Server
         server.Start()
         listening = True
         While (listening)
+            ' This runs on the listener's own thread, which has no windows to pump.
             While Not server.Pending() And listening
-                Application.DoEvents()
                 Sleep(10)
             End While
             If Not listening Then Exit While
-            Application.DoEvents()
             'Accept the connection
             Dim client As TcpClient
             client = server.AcceptTcpClient()

@@ -922,7 +922,7 @@ Partial Class Server
         Me.ToolStripStatusLabel1.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ToolStripStatusLabel1.Name = "ToolStripStatusLabel1"
         Me.ToolStripStatusLabel1.Size = New System.Drawing.Size(349, 17)
-        Me.ToolStripStatusLabel1.Text = "For More Inforation Please Visit:-htttp://www.vendor.example"
+        Me.ToolStripStatusLabel1.Text = "For More Inforation Please Visit:-http://www.vendor.example"
         '
         'ToolStripStatusLabel2
         '

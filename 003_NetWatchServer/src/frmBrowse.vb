@@ -69,7 +69,6 @@ Public Class frmBrowse
     Private l, m As Integer
     Public Sub SendMessage()
         Try
-            Application.DoEvents()
             ' SearchComputers sets the thread name to the computer name before Start, so this is
             ' the host to probe.
             Dim strCName As String = Threading.Thread.CurrentThread.Name
