@@ -29,14 +29,14 @@ for proj in tests/*/*.Tests.vbproj; do
   dll="$dir/bin/Release/net48/$name.dll"
   classes=$(awk '/^(Public|Friend) Class /{c=$3} /<Fact/{if(c!="")print c}' "$dir"/*.vb | sort -u)
   for class in $classes; do
-    for try in 1 2; do
+    for try in 1 2 3; do
       out=$(mktemp)
       timeout -k 10 300 bash -c "$(declare -f isolated); isolated mono '$runner' '$dll' -class '$ns.$class' -parallel none -noshadow" 2>&1 | tee "$out"
       rc=${PIPESTATUS[0]}
       line=$(grep -E "^ *$name +Total: " "$out" | tail -1)
       rm -f "$out"
       [ -n "$line" ] && break
-      echo "$ns.$class: no summary (exit $rc)$([ $try = 1 ] && echo ', trying once more')"
+      echo "$ns.$class: no summary (exit $rc)$([ $try -lt 3 ] && echo ', trying again')"
     done
     if [ -z "$line" ]; then status=1; failed=$((failed + 1)); continue; fi
     [ "$rc" -eq 0 ] || status=1
