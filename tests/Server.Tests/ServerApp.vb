@@ -69,8 +69,10 @@ Friend Module ServerApp
             ' can't start, which it says, and its sends reach the server's.
             Environment.SetEnvironmentVariable("PATH", Path.Combine(Root(), "stubs", "shutdown") & ":" & Environment.GetEnvironmentVariable("PATH"))
             Environment.SetEnvironmentVariable("NETWATCH_SHUTDOWN_LOG", ShutdownLog)
-            ' On the server's UI thread: libgdiplus draws text from one thread at a time.
-            OnUi(Sub() Call New NetWatchClient.Splash().Show())
+            Dim c As New Thread(Sub() Application.Run(New NetWatchClient.Splash))
+            c.SetApartmentState(ApartmentState.STA)
+            c.IsBackground = True
+            c.Start()
             Assert.True(Ui.WaitFor(Function() ClientGlobal("frmcleint") IsNot Nothing AndAlso CBool(ClientGlobal("listening")), 30))
             ClientForm = CType(ClientGlobal("frmcleint"), Form)
             EndWithoutFinalizing()
