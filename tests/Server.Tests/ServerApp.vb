@@ -40,8 +40,13 @@ Friend Module ServerApp
         End Using
     End Sub
 
-    ''' <summary>Starts the server and the client when not yet started, and points the shared state back at them.</summary>
-    Public Sub Start()
+    ''' <summary>
+    ''' Starts the server and the client when not yet started, and points the shared state back at
+    ''' them. With clientOnServerThread, the client's window shares the server's UI thread, which keeps
+    ''' libgdiplus (not safe to draw from two threads at once) from crashing the run; only for tests
+    ''' where the client's window never waits on the server's.
+    ''' </summary>
+    Public Sub Start(Optional ByVal clientOnServerThread As Boolean = False)
         If Not started Then
             started = True
             SetPorts(IPort, OPort, FPort, DPort)
@@ -69,10 +74,14 @@ Friend Module ServerApp
             ' can't start, which it says, and its sends reach the server's.
             Environment.SetEnvironmentVariable("PATH", Path.Combine(Root(), "stubs", "shutdown") & ":" & Environment.GetEnvironmentVariable("PATH"))
             Environment.SetEnvironmentVariable("NETWATCH_SHUTDOWN_LOG", ShutdownLog)
-            Dim c As New Thread(Sub() Application.Run(New NetWatchClient.Splash))
-            c.SetApartmentState(ApartmentState.STA)
-            c.IsBackground = True
-            c.Start()
+            If clientOnServerThread Then
+                OnUi(Sub() Call New NetWatchClient.Splash().Show())
+            Else
+                Dim c As New Thread(Sub() Application.Run(New NetWatchClient.Splash))
+                c.SetApartmentState(ApartmentState.STA)
+                c.IsBackground = True
+                c.Start()
+            End If
             Assert.True(Ui.WaitFor(Function() ClientGlobal("frmcleint") IsNot Nothing AndAlso CBool(ClientGlobal("listening")), 30))
             ClientForm = CType(ClientGlobal("frmcleint"), Form)
             EndWithoutFinalizing()

@@ -5,7 +5,7 @@
 Public Class ServerEventsTests
 
     Public Sub New()
-        ServerApp.Start()
+        ServerApp.Start(clientOnServerThread:=True)
     End Sub
 
     ''' <summary>
