@@ -667,31 +667,15 @@ Partial Public Class Server
     End Sub
 
     Private Sub LogOffToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LogOffToolStripMenuItem.Click
-        If Me.lstActive.SelectedItems.Count > 0 Then
-            Client = lstActive.SelectedItems(0).Text
-            Action = "LOGOFF"
-            trSendMessage = New Threading.Thread(AddressOf SendMessage)
-            trSendMessage.Start()
-
-        End If
+        SendToSelected("LOGOFF")
     End Sub
 
     Private Sub RestartToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RestartToolStripMenuItem.Click
-        If Me.lstActive.SelectedItems.Count > 0 Then
-            Client = lstActive.SelectedItems(0).Text
-            Action = "REBOOT"
-            trSendMessage = New Threading.Thread(AddressOf SendMessage)
-            trSendMessage.Start()
-        End If
+        SendToSelected("REBOOT")
     End Sub
 
     Private Sub ShutDownToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShutDownToolStripMenuItem.Click
-        If Me.lstActive.SelectedItems.Count > 0 Then
-            Client = lstActive.SelectedItems(0).Text
-            Action = "SHUTDOWN"
-            trSendMessage = New Threading.Thread(AddressOf SendMessage)
-            trSendMessage.Start()
-        End If
+        SendToSelected("SHUTDOWN")
     End Sub
 
 
