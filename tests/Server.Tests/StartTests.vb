@@ -57,12 +57,7 @@ Public Class StartTests
             Assert.Equal("Please Enter Serial Key | Please Enter Name | Please Enter Company | Please Enter Address | Please Enter a valid Email-Address ", ui.Said())
 
             ' What Register sends, answered by the licence service stand-in of this machine.
-            Dim service As HttpListener = Nothing
-            Try
-                service = LicenceService.Program.Start(LicenceService.Program.DefaultPrefix)
-            Catch ex As Exception When TypeOf ex Is HttpListenerException OrElse TypeOf ex Is SocketException
-                ' Already started on its own.
-            End Try
+            Dim service As HttpListener = StartLicenceService()
             Try
                 Dim clients As Integer = 0
                 Dim hd As String = r.GetHDSerial()
@@ -74,4 +69,44 @@ Public Class StartTests
             Assert.Null(LicenceKey())
         End Using
     End Sub
+
+    ''' <summary>The licence service stand-in of this machine; Nothing where it was started on its own.</summary>
+    Private Shared Function StartLicenceService() As HttpListener
+        Try
+            Return LicenceService.Program.Start(LicenceService.Program.DefaultPrefix)
+        Catch ex As Exception When TypeOf ex Is HttpListenerException OrElse TypeOf ex Is SocketException
+            Return Nothing
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The refused registration restarts the program (Application.Restart): the old process ends,
+    ''' and the new one starts from Splash, which says again that the software has expired. The
+    ''' program runs in processes of its own (tests/RestartHost), with a home of their own.
+    ''' </summary>
+    <Fact>
+    Public Sub RefusedRegistration_RestartsTheProgram_AndTheOldProcessEnds()
+        Dim home As String = Path.Combine(Path.GetTempPath(), "nw-restart-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(home)
+        Dim log As String = Path.Combine(home, "starts.log")
+        Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(Here(), "RestartHost.exe") & """ """ & log & """")
+        psi.UseShellExecute = False
+        psi.EnvironmentVariables("HOME") = home
+        psi.EnvironmentVariables("TMPDIR") = home
+        Dim service As HttpListener = StartLicenceService()
+        Try
+            Using first As Process = Process.Start(psi)
+                Assert.True(first.WaitForExit(60000), "the old process is still running")
+                Assert.True(Ui.WaitFor(Function() File.Exists(log) AndAlso File.ReadAllLines(log).Length >= 2, 60), "the new process did not end")
+                Dim lines() As String = File.ReadAllLines(log)
+                Assert.Equal(first.Id & ": This Software is Expired!Please Register | Registeration not Successfull!Invalid Serial Key Or Email Address,Application Will Restart", lines(0))
+                Assert.Matches("^[0-9]+: This Software is Expired!Please Register$", lines(1))
+                Assert.Equal(2, lines.Length)
+            End Using
+        Finally
+            If service IsNot Nothing Then service.Stop()
+            Process.Start("pkill", "-f " & home).WaitForExit()
+        End Try
+    End Sub
 End Class
+
