@@ -1,8 +1,9 @@
 ' Stand-in for System.Management (WMI), which Mono does not implement; compiled into the server.
 ' A scope naming this machine ("root\cimv2", "\\.\root\cimv2", or "\\NAME\root\cimv2" where NAME
-' resolves to one of this machine's addresses) is answered from this machine; any other computer
-' fails as an unreachable one does on Windows (COMException 0x800706BA, "The RPC server is
-' unavailable"). Queries: SELECT ... FROM class [WHERE prop = value [AND ...]] (every property is
+' resolves to one of its network interfaces' addresses) is answered from this machine; one naming
+' another computer is answered by that computer's WMI service stand-in (WmiService.vb, on the port
+' NETWATCH_WMI_PORT, default 63135), and fails as an unreachable computer does on Windows
+' (COMException 0x800706BA, "The RPC server is unavailable") when no service answers. Queries: SELECT ... FROM class [WHERE prop = value [AND ...]] (every property is
 ' returned); object paths: Class.Key="value". Property names are case-insensitive, as in WMI.
 ' Classes and properties answered:
 '   Win32_ComputerSystem  Name, Domain, Manufacturer, Model, SystemType, NumberOfProcessors,
@@ -60,11 +61,16 @@ Namespace Global.System.Management
         End Property
 
         Public Sub Connect()
-            If Not ThisMachine.Names(Server) Then
-                Throw New Runtime.InteropServices.COMException("The RPC server is unavailable. (Exception from HRESULT: 0x800706BA)", &H800706BA)
-            End If
+            If Not ThisMachine.Names(Server) Then Service.Ask(Server, Nothing)
             IsConnected = True
         End Sub
+
+        ''' <summary>A class's instances, from this machine or from the named computer's service.</summary>
+        Friend Function Instances(ByVal className As String) As List(Of Dictionary(Of String, Object))
+            If Not IsConnected Then Connect()
+            If ThisMachine.Names(Server) Then Return ThisMachine.Instances(className)
+            Return Service.Ask(Server, className)
+        End Function
     End Class
 
     Public Class ObjectQuery
@@ -103,11 +109,10 @@ Namespace Global.System.Management
         End Sub
 
         Public Function [Get]() As ManagementObjectCollection
-            If Not Scope.IsConnected Then Scope.Connect()
             Dim m As Match = Regex.Match(Query.QueryString, "^\s*select\s+.+?\s+from\s+(\w+)(?:\s+where\s+(.+?))?\s*$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
             If Not m.Success Then Throw New ManagementException("Invalid query")
             Dim found As New List(Of ManagementObject)
-            For Each props As Dictionary(Of String, Object) In ThisMachine.Instances(m.Groups(1).Value)
+            For Each props As Dictionary(Of String, Object) In Scope.Instances(m.Groups(1).Value)
                 If Matches(props, m.Groups(2).Value) Then found.Add(New ManagementObject(props))
             Next
             Return New ManagementObjectCollection(found)
@@ -231,10 +236,9 @@ Namespace Global.System.Management
                 scope.Path = rest.Substring(0, rest.IndexOf(":"c))
                 rest = rest.Substring(rest.IndexOf(":"c) + 1)
             End If
-            scope.Connect()
             Dim m As Match = Regex.Match(rest, "^(\w+)\.(\w+)\s*=\s*[""']?(.*?)[""']?$")
             If Not m.Success Then Throw New ManagementException("Invalid object path")
-            For Each p As Dictionary(Of String, Object) In ThisMachine.Instances(m.Groups(1).Value)
+            For Each p As Dictionary(Of String, Object) In scope.Instances(m.Groups(1).Value)
                 Dim v As Object = Nothing
                 If p.TryGetValue(m.Groups(2).Value, v) AndAlso String.Equals(CStr(v), m.Groups(3).Value, StringComparison.OrdinalIgnoreCase) Then Return p
             Next
@@ -245,7 +249,7 @@ Namespace Global.System.Management
     ''' <summary>Computes the WMI classes' instances from this machine.</summary>
     Friend Module ThisMachine
 
-        ''' <summary>True when the name is this machine's: ".", or a name resolving to one of its addresses.</summary>
+        ''' <summary>True when the name is this machine's: ".", or a name resolving to one of its interfaces' addresses.</summary>
         Function Names(ByVal server As String) As Boolean
             If server = "" OrElse server = "." Then Return True
             Dim addresses() As IPAddress
@@ -260,7 +264,7 @@ Namespace Global.System.Management
                     mine.Add(u.Address)
                 Next
             Next
-            Return addresses.Any(Function(a) IPAddress.IsLoopback(a) OrElse mine.Contains(a))
+            Return addresses.Any(Function(a) mine.Contains(a))
         End Function
 
         Function Instances(ByVal className As String) As List(Of Dictionary(Of String, Object))
@@ -275,7 +279,7 @@ Namespace Global.System.Management
             Throw New ManagementException("Invalid class")
         End Function
 
-        Private Function NewProps() As Dictionary(Of String, Object)
+        Function NewProps() As Dictionary(Of String, Object)
             Return New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
         End Function
 
@@ -467,5 +471,73 @@ Namespace Global.System.Management
             Next
             Return list
         End Function
+    End Module
+
+    ''' <summary>
+    ''' Another computer's WMI service (WmiService.vb there): a connection for each request, which
+    ''' is a class name; the answer is True and the class's instances (each property's name, type
+    ''' code and invariant text), or False and the error's message.
+    ''' </summary>
+    Friend Module Service
+
+        Function Port() As Integer
+            Return CInt(If(Environment.GetEnvironmentVariable("NETWATCH_WMI_PORT"), "63135"))
+        End Function
+
+        ''' <summary>The class's instances from the computer's service; with no class, only reaches it.</summary>
+        Function Ask(ByVal server As String, ByVal className As String) As List(Of Dictionary(Of String, Object))
+            Dim c As New Net.Sockets.TcpClient()
+            Try
+                c.Connect(server, Port())
+            Catch ex As Exception
+                c.Close()
+                Throw New Runtime.InteropServices.COMException("The RPC server is unavailable. (Exception from HRESULT: 0x800706BA)", &H800706BA)
+            End Try
+            Using c
+                If className Is Nothing Then Return Nothing
+                Dim stream As New BufferedStream(c.GetStream())
+                Dim w As New BinaryWriter(stream)
+                w.Write(className)
+                w.Flush()
+                Dim r As New BinaryReader(stream)
+                If Not r.ReadBoolean() Then Throw New ManagementException(r.ReadString())
+                Dim list As New List(Of Dictionary(Of String, Object))
+                For i As Integer = 1 To r.ReadInt32()
+                    Dim p As Dictionary(Of String, Object) = ThisMachine.NewProps()
+                    For j As Integer = 1 To r.ReadInt32()
+                        Dim name As String = r.ReadString()
+                        Dim code As TypeCode = CType(r.ReadInt32(), TypeCode)
+                        p(name) = Convert.ChangeType(r.ReadString(), code, Globalization.CultureInfo.InvariantCulture)
+                    Next
+                    list.Add(p)
+                Next
+                Return list
+            End Using
+        End Function
+
+        ''' <summary>Answers one request read from the stream with this machine's instances.</summary>
+        Sub Answer(ByVal connection As Stream)
+            Dim w As New BinaryWriter(New BufferedStream(connection))
+            Dim list As List(Of Dictionary(Of String, Object))
+            Try
+                list = ThisMachine.Instances(New BinaryReader(connection).ReadString())
+            Catch ex As ManagementException
+                w.Write(False)
+                w.Write(ex.Message)
+                w.Flush()
+                Return
+            End Try
+            w.Write(True)
+            w.Write(list.Count)
+            For Each p As Dictionary(Of String, Object) In list
+                w.Write(p.Count)
+                For Each kv As KeyValuePair(Of String, Object) In p
+                    w.Write(kv.Key)
+                    w.Write(CInt(Type.GetTypeCode(kv.Value.GetType())))
+                    w.Write(Convert.ToString(kv.Value, Globalization.CultureInfo.InvariantCulture))
+                Next
+            Next
+            w.Flush()
+        End Sub
     End Module
 End Namespace
