@@ -236,6 +236,42 @@ Public Class InventoryTests
     End Sub
 
     <Fact>
+    Public Sub Refresh_OfAnotherComputer_ReadsItsWmiService()
+        If Not Alone("InventoryTests.Refresh_OfAnotherComputer_ReadsItsWmiService") Then Return
+        Prepare()
+        ' Another computer: a loopback address that no interface here has, whose WMI service is the
+        ' stand-in's program under a host name of its own.
+        Dim other As String = "127.0.0.2"
+        Dim port As Integer = FreePort()
+        Environment.SetEnvironmentVariable("NETWATCH_WMI_PORT", port.ToString())
+        Dim exe As String = Path.Combine(Root(), "stubs", "Management", "bin", "Release", "net48", "WmiService.exe")
+        fakes.Add(Process.Start(New ProcessStartInfo("unshare", "--uts sh -c 'hostname nwremote; exec mono """ & exe & """ " & port & "'") With {.UseShellExecute = False}))
+        Assert.True(Ui.WaitFor(Function() Reaches(other, port), 20))
+        Sql("delete from Inventory where ComputerName=?", other)
+        Sql("insert into Inventory values(?,?,?,?,?)", m_local_domain_name, other, "System Information", "Name", "stale")
+        InventoryCompName = other
+        Using inv As New InvenTory
+            inv.Show()
+            CType(inv.Controls.Find("ToolStrip1", True)(0), ToolStrip).Items("ToolStripButton1").PerformClick()
+            Dim info As DataGridView = Ctl(Of DataGridView)(inv, "dtgInfo")
+            Assert.Equal("nwremote", Cells(info, 1)(Cells(info, 0).IndexOf("Name")))
+            Ctl(Of Button)(inv, "Button2").PerformClick()
+            Assert.Equal("nwremote", Cells(info, 1)(Cells(info, 0).IndexOf("CSName")))
+        End Using
+        Assert.Equal("", ui.Said())
+    End Sub
+
+    Private Shared Function Reaches(ByVal host As String, ByVal port As Integer) As Boolean
+        Try
+            Using c As New Net.Sockets.TcpClient(host, port)
+                Return True
+            End Using
+        Catch ex As Net.Sockets.SocketException
+            Return False
+        End Try
+    End Function
+
+    <Fact>
     Public Sub Refresh_OfAComputerThatDoesNotAnswer_KeepsItsInventory()
         If Not Alone("InventoryTests.Refresh_OfAComputerThatDoesNotAnswer_KeepsItsInventory") Then Return
         Prepare()
