@@ -1,6 +1,6 @@
 ''' <summary>
-''' Jobs 1 and 2: the start behind the licence check, and Registration's checks and the licence
-''' service's refusal. No test writes a licence.
+''' Jobs 1 and 2: the start behind the licence check (and its refusal while a client runs on this
+''' computer), and Registration's checks and the licence service's refusal. No test writes a licence.
 ''' </summary>
 Public Class StartTests
 
@@ -33,6 +33,28 @@ Public Class StartTests
         Assert.Equal("This Software is Expired!Please Register", said)
         Assert.Null(frmServer)
         Assert.Null(LicenceKey())
+    End Sub
+
+    <Fact>
+    Public Sub Start_WhileAClientRunsHere_SaysSo_AndEndsBeforeTheLicenceCheck()
+        If Not ServerApp.Alone("StartTests.Start_WhileAClientRunsHere_SaysSo_AndEndsBeforeTheLicenceCheck") Then Return
+        Dim client As Process = ClientProcess.Start()
+        Try
+            Dim said As String = Nothing
+            Dim t As New Thread(Sub()
+                                    Using ui As New Ui()
+                                        Application.Run(New Splash)
+                                        said = ui.Said()
+                                    End Using
+                                End Sub)
+            t.SetApartmentState(ApartmentState.STA)
+            t.Start()
+            Assert.True(t.Join(60000))
+            Assert.Equal("Netwatch Client is running on this System!Please Close it,then run Server", said)
+            Assert.Null(frmServer)
+        Finally
+            client.Kill()
+        End Try
     End Sub
 
     <Fact>
