@@ -1,47 +1,41 @@
-Imports System.Collections
 Imports System.Configuration.Install
 Imports System.IO
 Imports Microsoft.Win32
 
 ''' <summary>
-''' Runs the custom actions as installutil does: a TransactedInstaller over an AssemblyInstaller for
-''' CustomInstaller.dll (Install then Commit, Rollback on failure; Uninstall with /u). The dialogs
-''' they open are answered through Ui on this thread's modal loop.
+''' Runs the custom actions through the README's installer host, InstallHost (Install then Commit,
+''' Rollback on failure; Uninstall with /u), on CustomInstaller.dll. The dialogs they open are
+''' answered through Ui on this thread's modal loop.
 ''' </summary>
 Public Class InstallerTests
     Implements IDisposable
 
     Private Const KeyPath As String = "Software\ObtaZo\Netwatch"
-    Private ReadOnly fakes As New List(Of Process)
+    Private ReadOnly started As New List(Of Process)
 
     Public Sub New()
         Registry.CurrentUser.DeleteSubKeyTree("Software\ObtaZo", False)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each p As Process In fakes
+        For Each p As Process In started
             If Not p.HasExited Then p.Kill()
         Next
         Registry.CurrentUser.DeleteSubKeyTree("Software\ObtaZo", False)
     End Sub
 
-    ''' <summary>Runs Mono's installutil on CustomInstaller.dll in this process, so its dialogs open here.</summary>
-    Private Shared Sub InstallUtil()
-        Dim dll As String = GetType(MyCustomInstaller).Assembly.Location
-        Dim host As Reflection.Assembly = Reflection.Assembly.LoadFrom("/usr/lib/mono/4.5/installutil.exe")
-        ' A path that starts with "/" is read as an option, so the assembly is named from its folder.
-        Environment.CurrentDirectory = Path.GetDirectoryName(dll)
-        host.EntryPoint.Invoke(Nothing, New Object() {New String() {Path.GetFileName(dll)}})
-    End Sub
-
     ''' <summary>
-    ''' Mono's installutil calls Install for /u too (seen here), so Uninstall is run as a host that
-    ''' honours /u runs it.
+    ''' Runs the host (InstallHost.exe, beside this assembly) on CustomInstaller.dll in this process,
+    ''' so its dialogs open here; a failed step throws its InstallException.
     ''' </summary>
-    Private Shared Sub Uninstall()
-        Dim a As New MyCustomInstaller()
-        a.Context = New InstallContext(Nothing, New String() {"/u"})
-        a.Uninstall(New Hashtable())
+    Private Shared Sub Host(ByVal ParamArray options As String())
+        Dim dll As String = GetType(MyCustomInstaller).Assembly.Location
+        Dim exe As String = Path.Combine(Path.GetDirectoryName(dll), "InstallHost.exe")
+        Try
+            Reflection.Assembly.LoadFrom(exe).EntryPoint.Invoke(Nothing, New Object() {options.Concat({dll}).ToArray()})
+        Catch ex As Reflection.TargetInvocationException
+            Throw ex.InnerException
+        End Try
     End Sub
 
     ''' <summary>A running process with the given name: a copy of sleep, as a stand-in.</summary>
@@ -51,7 +45,7 @@ Public Class InstallerTests
         Dim exe As String = Path.Combine(dir, name)
         File.Copy("/bin/sleep", exe)
         Dim p As Process = Process.Start(New ProcessStartInfo(exe, "60") With {.UseShellExecute = False})
-        fakes.Add(p)
+        started.Add(p)
         Ui.WaitFor(Function() Process.GetProcessesByName(name).Length > 0, 5)
         Return p
     End Function
@@ -101,7 +95,7 @@ Public Class InstallerTests
         SetValue("IPort", "1")
         Dim installerProc As Process = FakeProcess("ObtaZo Installer")
         Using ui As New Ui(Language("RadioButton4", "CmdOk"))
-            InstallUtil()
+            Host()
         End Using
         Assert.Equal("63001", Value("IPort"))
         Assert.Equal("63002", Value("OPort"))
@@ -123,7 +117,7 @@ Public Class InstallerTests
             File.WriteAllText(dir & "/NetWatchClient.exe", "#!/bin/sh" & vbLf & "touch '" & marker & "'" & vbLf)
             Process.Start("chmod", "+x """ & dir & "/NetWatchClient.exe""").WaitForExit()
             Using ui As New Ui(Language("RadioButton1", "CmdOk"))
-                InstallUtil()
+                Host()
             End Using
             Assert.True(Ui.WaitFor(Function() File.Exists(marker), 5))
         Finally
@@ -149,7 +143,7 @@ Public Class InstallerTests
                                End If
                                Return Language("RadioButton2", "CmdOk")(f)
                            End Function)
-            InstallUtil()
+            Host()
             Assert.Equal("Please Select Language", ui.Said())
         End Using
         Assert.Equal("Ge", Registry.CurrentUser.OpenSubKey("SOFTWARE\ObtaZo").GetValue("Language"))
@@ -157,7 +151,7 @@ Public Class InstallerTests
         Registry.CurrentUser.DeleteSubKeyTree("Software\ObtaZo", False)
         Dim installerProc As Process = FakeProcess("ObtaZo Installer")
         Using ui As New Ui(Language("RadioButton1", "CmdCancel"))
-            InstallUtil()
+            Assert.Throws(Of InstallException)(Sub() Host())
         End Using
         Assert.Null(Registry.CurrentUser.OpenSubKey("SOFTWARE\ObtaZo").GetValue("Language"))
         ' Rollback ends the running installer process.
@@ -169,9 +163,10 @@ Public Class InstallerTests
         SetValue("pwval", "s3cret")
         SetValue("IPort", "7000")
         SetValue("OPort", "7001")
-        Dim client As Process = FakeProcess("NetWatchClient")
+        Dim client As Process = ClientProcess.Start()
+        started.Add(client)
         Using ui As New Ui(Password("admin", "s3cret"))
-            Uninstall()
+            Host("/u")
             Assert.Equal("Plase Enter Valid Password", ui.Said())
         End Using
         Assert.True(Ui.WaitFor(Function() client.HasExited, 5))
@@ -183,10 +178,11 @@ Public Class InstallerTests
     <Fact>
     Public Sub Uninstall_is_refused_on_cancel_and_after_three_wrong_passwords()
         SetValue("IPort", "7000")
-        Dim client As Process = FakeProcess("NetWatchClient")
+        Dim client As Process = ClientProcess.Start()
+        started.Add(client)
         For Each tries As String() In {New String() {Nothing}, New String() {"a", "b", "c"}}
             Using ui As New Ui(Password(tries))
-                Assert.Throws(Of InstallException)(Sub() Uninstall())
+                Assert.Throws(Of InstallException)(Sub() Host("/u"))
                 Assert.Equal(If(tries(0) Is Nothing, 0, 3), ui.Messages.Count)
             End Using
         Next
@@ -194,7 +190,7 @@ Public Class InstallerTests
         Assert.Equal("7000", Value("IPort"))
         ' With no password stored, it is "admin".
         Using ui As New Ui(Password("admin"))
-            Uninstall()
+            Host("/u")
         End Using
         Assert.True(Ui.WaitFor(Function() client.HasExited, 5))
     End Sub
