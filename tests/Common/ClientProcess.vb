@@ -11,7 +11,7 @@ Public Module ClientProcess
         ' tests/<project>/bin/<configuration>/net48: the client of the same configuration.
         Dim config As String = Path.GetFileName(Path.GetDirectoryName(here))
         Dim dir As String = Path.GetFullPath(Path.Combine(here, "../../../../../001_NetWatchClient/src/bin", config, "net48"))
-        Dim home As String = Path.Combine(Path.GetTempPath(), "nw-client-" & Guid.NewGuid().ToString("N"))
+        Dim home As String = Path.Combine(Path.GetTempPath(), "nw-readme-client-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(home)
         Dim psi As New ProcessStartInfo(Path.Combine(dir, "NetWatchClient"), """" & Path.Combine(dir, "NetWatchClient.exe") & """")
         psi.UseShellExecute = False
