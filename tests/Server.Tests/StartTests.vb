@@ -8,27 +8,36 @@ Public Class StartTests
         Return Registry.CurrentUser.OpenSubKey("SOFTWARE\" & New Crypt().Encrypt("SQLicence"))
     End Function
 
-    <Fact>
-    Public Sub Start_WithNoLicence_SaysItExpired_OpensRegistration_AndExitEndsTheProgram()
-        If Not ServerApp.Alone("StartTests.Start_WithNoLicence_SaysItExpired_OpensRegistration_AndExitEndsTheProgram") Then Return
-        Assert.Null(LicenceKey())
-        Dim registration As Boolean
+    ''' <summary>
+    ''' Runs the server's start (Splash) on a UI thread of its own until the program ends (its
+    ''' message loop returns); the message boxes answered.
+    ''' </summary>
+    Private Shared Function RunSplash(ByVal onDialog As Func(Of Form, Boolean)) As String
         Dim said As String = Nothing
         Dim t As New Thread(Sub()
-                                Using ui As New Ui(Function(f As Form)
-                                                       If Not TypeOf f Is Registration Then Return False
-                                                       registration = True
-                                                       f.BeginInvoke(New MethodInvoker(Sub() CType(f, Registration).btnExit.PerformClick()))
-                                                       Return True
-                                                   End Function)
+                                Using ui As New Ui(onDialog)
                                     Application.Run(New Splash)
                                     said = ui.Said()
                                 End Using
                             End Sub)
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
-        ' Exit closes Registration, and the program ends: its message loop returns.
         Assert.True(t.Join(60000))
+        Return said
+    End Function
+
+    <Fact>
+    Public Sub Start_WithNoLicence_SaysItExpired_OpensRegistration_AndExitEndsTheProgram()
+        If Not ServerApp.Alone("StartTests.Start_WithNoLicence_SaysItExpired_OpensRegistration_AndExitEndsTheProgram") Then Return
+        Assert.Null(LicenceKey())
+        Dim registration As Boolean
+        ' Exit closes Registration, and the program ends.
+        Dim said As String = RunSplash(Function(f As Form)
+                                           If Not TypeOf f Is Registration Then Return False
+                                           registration = True
+                                           f.BeginInvoke(New MethodInvoker(Sub() CType(f, Registration).btnExit.PerformClick()))
+                                           Return True
+                                       End Function)
         Assert.True(registration)
         Assert.Equal("This Software is Expired!Please Register", said)
         Assert.Null(frmServer)
@@ -40,17 +49,7 @@ Public Class StartTests
         If Not ServerApp.Alone("StartTests.Start_WhileAClientRunsHere_SaysSo_AndEndsBeforeTheLicenceCheck") Then Return
         Dim client As Process = ClientProcess.Start()
         Try
-            Dim said As String = Nothing
-            Dim t As New Thread(Sub()
-                                    Using ui As New Ui()
-                                        Application.Run(New Splash)
-                                        said = ui.Said()
-                                    End Using
-                                End Sub)
-            t.SetApartmentState(ApartmentState.STA)
-            t.Start()
-            Assert.True(t.Join(60000))
-            Assert.Equal("Netwatch Client is running on this System!Please Close it,then run Server", said)
+            Assert.Equal("Netwatch Client is running on this System!Please Close it,then run Server", RunSplash(Nothing))
             Assert.Null(frmServer)
         Finally
             client.Kill()
