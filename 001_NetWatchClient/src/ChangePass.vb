@@ -12,12 +12,12 @@ Public Class ChangePass
         Try
             objRegistryKey = Registry.CurrentUser.OpenSubKey("Software\ObtaZo\Netwatch", True)
             If objRegistryKey Is Nothing Then
-                strPass = "admin"
+                strPass = HashPassword("admin")
             Else
                 Dim strPassword As Object
                 strPassword = objRegistryKey.GetValue("pwval")
                 If strPassword Is Nothing Then
-                    strPass = "admin"
+                    strPass = HashPassword("admin")
                 Else
                     strPass = strPassword.ToString
                 End If
@@ -39,17 +39,19 @@ Public Class ChangePass
                 MessageBox.Show("Current Password and Confirm Password is not Same")
                 Exit Sub
             End If
-            If strPass <> txtCurrentPass.Text Then
+            If Not PasswordMatches(txtCurrentPass.Text, strPass) Then
                 MessageBox.Show("Current Password is Wrong")
                 Exit Sub
             End If
 
             If objRegistryKey Is Nothing Then
-                Registry.CurrentUser.CreateSubKey("Software\ObtaZo\Netwatch")
+                Registry.CurrentUser.CreateSubKey("Software\ObtaZo\Netwatch").Close()
+            Else
+                objRegistryKey.Close()
             End If
             objRegistryKey = Registry.CurrentUser.OpenSubKey("Software\ObtaZo\Netwatch", True)
             Dim pass As String = txtNewPass.Text
-            objRegistryKey.SetValue("pwval", pass, RegistryValueKind.String)
+            objRegistryKey.SetValue("pwval", HashPassword(pass), RegistryValueKind.String)
             MessageBox.Show("Successfully Password Changed", "ObtaZo NetWatch", MessageBoxButtons.OK, MessageBoxIcon.Information)
             txtNewPass.Text = ""
             txtConPass.Text = ""

@@ -73,7 +73,11 @@ Imports System.IO
 
             If father Is Nothing Then
 
-                Registry.CurrentUser.CreateSubKey("Software\ObtaZo\Netwatch")
+                Registry.CurrentUser.CreateSubKey("Software\ObtaZo\Netwatch").Close()
+
+            Else
+
+                father.Close()
 
             End If
 
@@ -93,6 +97,8 @@ Imports System.IO
             End Try
 
         Catch ex As Exception
+
+            Throw New InstallException(ex.Message, ex)
 
         Finally
 
@@ -159,9 +165,10 @@ Imports System.IO
 
         End Try
 
-        If IO.File.Exists(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) + "\ObtaZo\ObtaZo NetWatch Client\NetWatchClient.exe") Then
+        ' The client is installed in the folder of this library, wherever the user put it.
+        If IO.File.Exists(IO.Path.Combine(IO.Path.GetDirectoryName(Me.GetType.Assembly.Location), "NetWatchClient.exe")) Then
 
-            Process.Start(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) + "\ObtaZo\ObtaZo NetWatch Client\NetWatchClient.exe")
+            Process.Start(IO.Path.Combine(IO.Path.GetDirectoryName(Me.GetType.Assembly.Location), "NetWatchClient.exe"))
 
         End If
 

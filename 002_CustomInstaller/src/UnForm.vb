@@ -14,7 +14,7 @@ Public Class UnForm
 
         If father Is Nothing Then
 
-            password = "admin"
+            password = HashPassword("admin")
 
         Else
 
@@ -22,16 +22,18 @@ Public Class UnForm
 
             If str Is Nothing Then
 
-                password = "admin"
+                password = HashPassword("admin")
             Else
 
                 password = str.ToString
 
             End If
 
+            father.Close()
+
         End If
 
-        If password <> txtPassword.Text Then
+        If Not PasswordMatches(txtPassword.Text, password) Then
 
             MessageBox.Show("Plase Enter Valid Password")
 

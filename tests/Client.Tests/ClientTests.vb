@@ -232,8 +232,17 @@ Public Class ClientTests
                                             End Sub))
             Assert.True(Said(a(3)), a(3) & " not said: " & Boxes.Said())
         Next
-        Assert.Equal("new1", Policy("Software\ObtaZo\Netwatch", "pwval"))
         Assert.True(Ui.WaitFor(Function() OnUi(Function() Not f.Visible), 5))
+        ' Stored as a hash, not as the text; the next change takes it as the current one.
+        Assert.DoesNotContain("new1", CStr(Policy("Software\ObtaZo\Netwatch", "pwval")))
+        f = OpenDialog(Of ChangePass)(Function(c) c.mnuChangePass)
+        f.BeginInvoke(New MethodInvoker(Sub()
+                                            f.txtCurrentPass.Text = "new1"
+                                            f.txtNewPass.Text = "new2"
+                                            f.txtConPass.Text = "new2"
+                                            f.cmdSave.PerformClick()
+                                        End Sub))
+        Assert.True(Said("Successfully Password Changed | Successfully Password Changed"), Boxes.Said())
     End Sub
 
     <Fact>

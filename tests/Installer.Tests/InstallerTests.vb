@@ -109,19 +109,19 @@ Public Class InstallerTests
 
     <Fact>
     Public Sub Commit_starts_the_installed_client_where_it_exists()
-        Dim dir As String = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "/ObtaZo/ObtaZo NetWatch Client"
+        ' Installed in the library's folder, whatever the program folder's name.
+        Dim exe As String = Path.Combine(Path.GetDirectoryName(GetType(MyCustomInstaller).Assembly.Location), "NetWatchClient.exe")
         Dim marker As String = Path.Combine(Path.GetTempPath(), "nw-client-started")
         File.Delete(marker)
-        Directory.CreateDirectory(dir)
         Try
-            File.WriteAllText(dir & "/NetWatchClient.exe", "#!/bin/sh" & vbLf & "touch '" & marker & "'" & vbLf)
-            Process.Start("chmod", "+x """ & dir & "/NetWatchClient.exe""").WaitForExit()
+            File.WriteAllText(exe, "#!/bin/sh" & vbLf & "touch '" & marker & "'" & vbLf)
+            Process.Start("chmod", "+x """ & exe & """").WaitForExit()
             Using ui As New Ui(Language("RadioButton1", "CmdOk"))
                 Host()
             End Using
             Assert.True(Ui.WaitFor(Function() File.Exists(marker), 5))
         Finally
-            Directory.Delete(Path.GetDirectoryName(dir), True)
+            File.Delete(exe)
             File.Delete(marker)
         End Try
     End Sub
@@ -160,7 +160,8 @@ Public Class InstallerTests
 
     <Fact>
     Public Sub Uninstall_with_the_changed_password_ends_the_clients_and_resets_the_ports()
-        SetValue("pwval", "s3cret")
+        ' As the client's Change Password stores it.
+        SetValue("pwval", HashPassword("s3cret"))
         SetValue("IPort", "7000")
         SetValue("OPort", "7001")
         Dim client As Process = ClientProcess.Start()
