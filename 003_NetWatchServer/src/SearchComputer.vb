@@ -34,9 +34,13 @@ Public Class SearchComputer
 
         For Each reg In DrComputer.Children
             Application.DoEvents()
-            objErr = System.Net.Dns.GetHostEntry(reg.Name)
-            ' Uses the first resolved address.
-            strIP = objErr.AddressList(0).ToString
+            ' Uses the first resolved address; a computer whose name does not resolve is kept with none.
+            Try
+                objErr = System.Net.Dns.GetHostEntry(reg.Name)
+                strIP = objErr.AddressList(0).ToString
+            Catch ex As System.Net.Sockets.SocketException
+                strIP = ""
+            End Try
             InsertComputer(Connection.m_local_domain_name, reg.Name, strIP)
         Next
 

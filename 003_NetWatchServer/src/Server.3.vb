@@ -361,7 +361,7 @@ Partial Public Class Server
 
             Dim readStr, reqStr As String
             readStr = reader.ReadLine
-            reqStr = readStr.ToUpper
+            reqStr = If(readStr, "").ToUpper
             Dim writer As StreamWriter
             writer = New StreamWriter(networkStream)
             Try
@@ -377,6 +377,8 @@ Partial Public Class Server
                     If FILENAME.Contains("\") Then
                         FILENAME = FILENAME.Substring(FILENAME.LastIndexOf("\") + 1, (FILENAME.Length - FILENAME.LastIndexOf("\") - 1))
                     End If
+                    ' A client on Unix names its folders with forward slashes.
+                    FILENAME = Path.GetFileName(FILENAME)
                     writer.WriteLine("###OK###")
                     writer.Flush()
                     trFile = New Threading.Thread(AddressOf ListenToServerFOR_fiLE)
@@ -413,6 +415,7 @@ Partial Public Class Server
         server = New TcpListener(serverEndPoint)
         Dim fileplace As String
         Dim msg As String
+        Dim client As TcpClient = Nothing
         Try
             server.Start()
             listening = True
@@ -422,7 +425,6 @@ Partial Public Class Server
             If Not listening Then
             Else
                 'Accept the connection
-                Dim client As TcpClient
                 client = server.AcceptTcpClient()
 
 
@@ -470,6 +472,9 @@ Partial Public Class Server
 
             server.Stop()
         Catch ex As Exception
+            ' The port and the connection are released, so the next announced file is received.
+            server.Stop()
+            If client IsNot Nothing Then client.Close()
             MsgBox(ex.Message)
             listening = False
         End Try

@@ -3,11 +3,12 @@ Imports System.Net
 Imports Microsoft.Win32
 ''' <summary>
 ''' Validates and stores the four TCP ports the server uses. cmdSave_Click runs its checks in a
-''' fixed order: every box must be filled, no two boxes may match, and each port must be free on
-''' this machine according to CheckPort. It stops at the first failure and shows a message. Only
-''' when every check passes are the four values written as strings under a key in HKEY_CURRENT_USER,
-''' after which the user may restart the application. The KeyPress handlers keep the boxes to
-''' digits, and Button1 opens a separate window that shows the current ports.
+''' fixed order: every box must be filled, no two boxes may hold the same port, none may be above
+''' 65535, and each port must be free on this machine according to CheckPort. It stops at the first
+''' failure and shows a message. Only when every check passes are the four values written as
+''' strings under a key in HKEY_CURRENT_USER, after which the user may restart the application.
+''' The KeyPress handlers keep the boxes to digits, and Button1 opens a separate window that shows
+''' the current ports.
 ''' </summary>
 Public Class Settings
 
@@ -35,17 +36,20 @@ Public Class Settings
         ElseIf txtDport.Text = "" Then
             MessageBox.Show("Please Enter Desktop Port")
 
-        ElseIf txtIport.Text = txtOutP.Text Or txtIport.Text = txtFport.Text Or txtIport.Text = txtDport.Text Then
+        ElseIf Val(txtIport.Text) = Val(txtOutP.Text) Or Val(txtIport.Text) = Val(txtFport.Text) Or Val(txtIport.Text) = Val(txtDport.Text) Then
             MessageBox.Show("Please provide Unique Port")
 
-        ElseIf txtOutP.Text = txtIport.Text Or txtOutP.Text = txtFport.Text Or txtOutP.Text = txtDport.Text Then
+        ElseIf Val(txtOutP.Text) = Val(txtIport.Text) Or Val(txtOutP.Text) = Val(txtFport.Text) Or Val(txtOutP.Text) = Val(txtDport.Text) Then
             MessageBox.Show("Please provide Unique Port")
 
-        ElseIf txtFport.Text = txtIport.Text Or txtFport.Text = txtOutP.Text Or txtFport.Text = txtDport.Text Then
+        ElseIf Val(txtFport.Text) = Val(txtIport.Text) Or Val(txtFport.Text) = Val(txtOutP.Text) Or Val(txtFport.Text) = Val(txtDport.Text) Then
             MessageBox.Show("Please provide Unique Port")
 
-        ElseIf txtDport.Text = txtIport.Text Or txtDport.Text = txtOutP.Text Or txtDport.Text = txtFport.Text Then
+        ElseIf Val(txtDport.Text) = Val(txtIport.Text) Or Val(txtDport.Text) = Val(txtOutP.Text) Or Val(txtDport.Text) = Val(txtFport.Text) Then
             MessageBox.Show("Please provide Unique Port")
+
+        ElseIf Val(txtIport.Text) > 65535 Or Val(txtOutP.Text) > 65535 Or Val(txtFport.Text) > 65535 Or Val(txtDport.Text) > 65535 Then
+            MessageBox.Show("Please provide Valid Port")
         Else
             ' Val turns the digits into a number, and the KeyPress handlers and a MaxLength of 5
             ' keep each box to at most five digits. A True result means the port could not be
@@ -80,7 +84,9 @@ Public Class Settings
                                 ' leaving oRegistry set for the writes below.
                                 oRegistry = Registry.CurrentUser.OpenSubKey("Software\ObtaZo\Netwatch", True)
                                 If oRegistry Is Nothing Then
-                                    Registry.CurrentUser.CreateSubKey("Software\ObtaZo\Netwatch")
+                                    Registry.CurrentUser.CreateSubKey("Software\ObtaZo\Netwatch").Close()
+                                Else
+                                    oRegistry.Close()
                                 End If
                                 oRegistry = Registry.CurrentUser.OpenSubKey("Software\ObtaZo\Netwatch", True)
                                 ' All four values are stored as strings under the names IPort,

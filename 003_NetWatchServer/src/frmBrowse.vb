@@ -41,6 +41,8 @@ Public Class frmBrowse
     Private Sub SearchComputers()
         ' This method runs off the UI thread, so the form is changed only through Invoke.
         Me.Invoke(New ShowProgress(AddressOf Me.ShowBar))
+        l = 0
+        m = 0
         DrComputer.Path = "WinNT://" & m_local_domain_name
         ' The WinNT provider lists every kind of domain object, so the filter keeps only computer
         ' entries.
@@ -61,13 +63,16 @@ Public Class frmBrowse
             End If
         Next
 
-        Do While m > l
+        ' Waits until every probe has ended, answered or not.
+        Do While m < l
+            Threading.Thread.Sleep(10)
         Loop
         Me.Invoke(New DisableProgress(AddressOf Me.HideBar))
         MessageBox.Show("Search Completed")
     End Sub
     Private l, m As Integer
     Public Sub SendMessage()
+        Dim tcpClient As TcpClient = Nothing
         Try
             ' SearchComputers sets the thread name to the computer name before Start, so this is
             ' the host to probe.
@@ -79,7 +84,7 @@ Public Class frmBrowse
             Dim ipAddr As System.Net.IPAddress = ipHost.AddressList(0)
             'Initiate a connection
             Dim ipEndPoint As New System.Net.IPEndPoint(ipAddr, nPort)
-            Dim tcpClient As New TcpClient()
+            tcpClient = New TcpClient()
             tcpClient.Connect(ipEndPoint)
             'Open a NetworkStream for data transion
             Dim networkStream As NetworkStream = tcpClient.GetStream()
@@ -93,15 +98,18 @@ Public Class frmBrowse
             If strResponse = "###OK###" Then
                 ' Grid rows may only be added on the UI thread, hence Invoke.
                 dtgClient.Invoke(New UpdateActiveList(AddressOf UpdateList), strCName)
-                m += 1
+                Threading.Interlocked.Increment(m)
             Else
-                m += 1
+                Threading.Interlocked.Increment(m)
             End If
             streamRead.Close()
             streamSend.Close()
             networkStream.Close()
 
         Catch ex As Exception
+            ' A computer that doesn't resolve, answer or reply still counts as probed.
+            If tcpClient IsNot Nothing Then tcpClient.Close()
+            Threading.Interlocked.Increment(m)
         End Try
     End Sub
     Private Sub UpdateList(ByVal host As String)

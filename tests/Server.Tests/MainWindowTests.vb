@@ -26,6 +26,10 @@ Public Class MainWindowTests
     <Fact>
     Public Sub Listener_AnswersItsServerQuestion_AndShowsTheClientsMessage()
         ServerApp.Start()
+        ' A client that connects and leaves without a line doesn't stop the listener.
+        Using c As New TcpClient()
+            c.Connect(HostAddress(), OPort)
+        End Using
         Assert.Equal("###YES###", Ask("###Are You My Server###"))
         Assert.Equal("###NO###", Ask("###WHAT###"))
         ' The client's Send finds the server by that question, then sends its message.
@@ -91,16 +95,26 @@ Public Class MainWindowTests
             t.IsBackground = True
             t.Start()
         End If
+        ' A connection that the computers' listener holds for two seconds keeps the probes waiting:
+        ' the search is completed once they have been answered.
+        Dim hold As New TcpClient()
+        hold.Connect(IPAddress.Loopback, IPort)
+        Dim release As New Thread(Sub()
+                                      Thread.Sleep(2000)
+                                      hold.Close()
+                                  End Sub)
         Dim browse As frmBrowse = Nothing
         ServerApp.UI.OnDialog = Function(f As Form)
                           If Not TypeOf f Is frmBrowse Then Return False
+                          release.Start()
                           browse = CType(f, frmBrowse)
                           f.BeginInvoke(New MethodInvoker(Sub() browse.btnSearch.PerformClick()))
                           Return True
                       End Function
         Click(Sub() frmServer.tbl_btn_All_Brose_Side.PerformClick())
         Dim found As Func(Of List(Of String)) = Function() CType(browse.Invoke(Function() browse.dtgClient.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)).ToList()), List(Of String))
-        Assert.True(Ui.WaitFor(Function() browse IsNot Nothing AndAlso found().Count = expected.Count AndAlso ServerApp.UI.Said() = "Search Completed", 30), ServerApp.UI.Said())
+        Assert.True(Ui.WaitFor(Function() ServerApp.UI.Said() = "Search Completed", 30), ServerApp.UI.Said())
+        Assert.Equal(expected.Count, found().Count)
         answering.Stop()
         Assert.Equal(expected.OrderBy(Function(x) x), found().OrderBy(Function(x) x))
         ' Tick the first and add it.
@@ -204,12 +218,13 @@ Public Class MainWindowTests
                    End Sub
         save("", free(1), free(2), free(3), 1)
         save(free(0), free(1), free(1), free(3), 1)
+        save(70000, free(1), free(2), free(3), 1)
         ' The server's own listener holds its outgoing port.
         save(free(0), OPort, free(2), free(3), 1)
         ServerApp.UI.Answer = DialogResult.No
         save(free(0), free(1), free(2), free(3), 2)
         Try
-            Assert.Equal("Please Enter Incoming Port | Please provide Unique Port | This Tcp Outgoing Port Is already Using By Program!Please Specify Another | Successfully Settings Saved | This Program Needs To Restart to Implement The Port!Restart Now", ServerApp.UI.Said())
+            Assert.Equal("Please Enter Incoming Port | Please provide Unique Port | Please provide Valid Port | This Tcp Outgoing Port Is already Using By Program!Please Specify Another | Successfully Settings Saved | This Program Needs To Restart to Implement The Port!Restart Now", ServerApp.UI.Said())
             Assert.True(Ui.WaitFor(Function() settings.IsDisposed OrElse Not settings.Visible, 10))
             Using k As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\ObtaZo\Netwatch")
                 Assert.Equal(free.Select(Function(p) CStr(p)), {"IPort", "OPort", "file", "desk"}.Select(Function(n) CStr(k.GetValue(n))))
@@ -255,18 +270,26 @@ Public Class LoadAloneTests
         Assert.Equal("File Transfer Port is Already in Use!", ServerApp.UI.Said())
         taken.Stop()
 
-        Assert.Equal("###OK###", Ask("###FILE###report.txt###", o))
-        Dim data As Byte() = Text.Encoding.ASCII.GetBytes("twelve bytes")
         Dim c As TcpClient = Nothing
-        Assert.True(Ui.WaitFor(Function()
-                                   Try
-                                       c = New TcpClient()
-                                       c.Connect(host, f)
-                                       Return True
-                                   Catch ex As SocketException
-                                       Return False
-                                   End Try
-                               End Function, 10), ServerApp.UI.Said())
+        Dim connect As Func(Of Boolean) = Function()
+                                              Try
+                                                  c = New TcpClient()
+                                                  c.Connect(host, f)
+                                                  Return True
+                                              Catch ex As SocketException
+                                                  Return False
+                                              End Try
+                                          End Function
+        ' A client that connects and leaves without sending: the error is said, and the port freed.
+        Assert.Equal("###OK###", Ask("###FILE###lost.txt###", o))
+        Assert.True(Ui.WaitFor(connect, 10), ServerApp.UI.Said())
+        c.Close()
+        Assert.True(Ui.WaitFor(Function() ServerApp.UI.Messages.Count = 2, 10), ServerApp.UI.Said())
+
+        ' The full path of a client on Unix.
+        Assert.Equal("###OK###", Ask("###FILE###/home/user/report.txt###", o))
+        Dim data As Byte() = Text.Encoding.ASCII.GetBytes("twelve bytes")
+        Assert.True(Ui.WaitFor(connect, 10), ServerApp.UI.Said())
         Using w As New BinaryWriter(c.GetStream())
             w.Write(CLng(data.Length))
             w.Write(data)
