@@ -125,8 +125,9 @@ Public Class FrmSendFile
 
         Dim serverIP As String = ServerName
         Dim port As Int32 = OutGoingPort
+        Dim client As TcpClient = Nothing
         Try
-            Dim client As TcpClient = New TcpClient(serverIP, port)
+            client = New TcpClient(serverIP, port)
             Dim networkStream As NetworkStream = client.GetStream()
             Dim writer As StreamWriter = New StreamWriter(networkStream)
             Dim reader As StreamReader = New StreamReader(networkStream)
@@ -144,12 +145,13 @@ Public Class FrmSendFile
 
             End If
             ' The handshake connection is closed right after TRFILE starts, because SendfILE opens
-            ' its own connection on FilePort. Errors are caught with no message.
+            ' its own connection on FilePort. An error closes it and is shown.
             reader.Close()
             writer.Close()
             networkStream.Close()
         Catch e As Exception
-
+            If client IsNot Nothing Then client.Close()
+            MsgBox(e.Message)
         End Try
     End Sub
 
@@ -163,13 +165,14 @@ Public Class FrmSendFile
         For Each Machine As DirectoryEntry In Me.DirectoryEntry1.Children
             ' Each machine has its own Try, so a computer that can't be resolved or refuses the
             ' connection only skips that machine.
+            Dim tcpClient As TcpClient = Nothing
             Try
 
                 Dim host As IPHostEntry, ip As IPAddress
                 host = Dns.Resolve(Machine.Name)
                 ip = host.AddressList(0)
                 Dim ipEndpoint As New IPEndPoint(ip, OutGoingPort)
-                Dim tcpClient As New TcpClient()
+                tcpClient = New TcpClient()
                 tcpClient.Connect(ipEndpoint)
                 Dim networkStream As NetworkStream = tcpClient.GetStream()
                 Dim writer As StreamWriter = New StreamWriter(networkStream)
@@ -193,7 +196,7 @@ Public Class FrmSendFile
                     Exit For
                 End If
             Catch ex As Exception
-
+                If tcpClient IsNot Nothing Then tcpClient.Close()
             End Try
         Next
 
@@ -203,6 +206,8 @@ Public Class FrmSendFile
     ''' Target of the ShowProgress delegate, so it runs on the UI thread through Invoke.
     ''' </summary>
     Private Sub ShowProgressBar()
+        ' The form's designed height ends below the file name; it grows to show the progress.
+        Me.ClientSize = New Size(Me.ClientSize.Width, ProgressBar1.Bottom + 8)
         ProgressBar1.Visible = True
         Label1.Visible = True
         btnBroswe.Enabled = False
@@ -232,6 +237,7 @@ Public Class FrmSendFile
             If Me.InvokeRequired Then
                 Me.Invoke(New ShowProgress(AddressOf ShowProgressBar))
             Else
+                Me.ClientSize = New Size(Me.ClientSize.Width, ProgressBar1.Bottom + 8)
                 ProgressBar1.Visible = True
                 Label1.Visible = True
                 btnBroswe.Enabled = False
@@ -243,7 +249,8 @@ Public Class FrmSendFile
             Dim nsStream As NetworkStream
             sClient = New TcpClient(serverIP, port)
             nsStream = sClient.GetStream
-            Dim filename As String = txtFileName.Text
+            ' The text box belongs to the form's thread.
+            Dim filename As String = CStr(Me.Invoke(New Func(Of String)(Function() txtFileName.Text)))
             Using fcStream As NetworkStream = sClient.GetStream
                 Using fs As New FileStream(filename, FileMode.Open)
                     Using br As New BinaryReader(fs)
@@ -272,8 +279,14 @@ Public Class FrmSendFile
             End If
 
         Catch ex As Exception
-            ' Any failure only shows the message here, and the controls disabled above stay
-            ' disabled.
+            ' Any failure shows the message, and the controls disabled above are enabled again, so
+            ' the user can retry.
+            Me.Invoke(New MethodInvoker(Sub()
+                                            ProgressBar1.Visible = False
+                                            Label1.Visible = False
+                                            btnBroswe.Enabled = True
+                                            btnsend.Enabled = True
+                                        End Sub))
             MsgBox(ex.Message)
         End Try
 

@@ -122,6 +122,7 @@ Public Class frmProcess
                 Dim pw As System.Diagnostics.Process
                 For Each pw In ListProcess
                     pw.Kill()
+                    pw.WaitForExit(5000)
                     pw.Close()
                 Next
                 Dim a As Integer
