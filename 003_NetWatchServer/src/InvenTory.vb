@@ -270,7 +270,7 @@ Public Class InvenTory
     ''' <summary>
     ''' GetProcessesByName matches every process with that name, so all instances are killed, not
     ''' just one. Any exception, such as access denied or a process already exited, ends the loop
-    ''' silently, and the remaining processes are left running.
+    ''' and is shown, and the remaining processes are left running.
     ''' </summary>
     Public Sub KillProcess(ByVal appName As String)
         Try
@@ -280,7 +280,7 @@ Public Class InvenTory
                 myProc.Kill()
             Next
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -312,8 +312,8 @@ Public Class InvenTory
 
     ''' <summary>
     ''' Starts the selected file name with Process.Start on this machine, even when the inventory
-    ''' belongs to another computer. With no selected row, SelectedRows(0) throws and the empty
-    ''' Catch hides it, as it does any start failure.
+    ''' belongs to another computer. With no selected row, SelectedRows(0) throws, and the Catch
+    ''' shows that error, as it does any start failure.
     ''' </summary>
     Private Sub StartToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StartToolStripMenuItem.Click
         If MessageBox.Show("Are You Sure Want to Start This Process", "Obtazo Netwatch", MessageBoxButtons.YesNo) = DialogResult.No Then
@@ -324,7 +324,7 @@ Public Class InvenTory
             myproc.StartInfo.FileName = dtGInstalledSoft.SelectedRows(0).Cells(4).Value
             myproc.Start()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
 
@@ -353,6 +353,7 @@ Public Class InvenTory
     ''' </summary>
     Public Sub SendMessage()
 
+        Dim client As TcpClient = Nothing
         Try
 
 
@@ -361,7 +362,7 @@ Public Class InvenTory
             Dim dnsHost As IPHostEntry = Dns.Resolve(clientName)
             Dim ipAddr As IPAddress = dnsHost.AddressList(0)
             Dim server As New IPEndPoint(ipAddr, portnr)
-            Dim client As New TcpClient
+            client = New TcpClient
             client.Connect(server)
             Dim netStream As System.Net.Sockets.NetworkStream = client.GetStream
 
@@ -396,8 +397,9 @@ Public Class InvenTory
             netStream.Close()
 
         Catch ex As Exception
-            ' Connection, DNS and stream errors all end here and appear as a message box raised
-            ' from the worker thread.
+            ' Connection, DNS and stream errors all end here, close the connection and appear as a
+            ' message box raised from the worker thread.
+            If client IsNot Nothing Then client.Close()
             MsgBox(ex.Message)
         End Try
 
@@ -451,7 +453,9 @@ Public Class InvenTory
                 Dim objDisallowRun As RegistryKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Policies\Explorer\DisallowRun", False)
 
                 If objDisallowRun Is Nothing Then
-                    Key.CreateSubKey("DisallowRun")
+                    Key.CreateSubKey("DisallowRun").Close()
+                Else
+                    objDisallowRun.Close()
                 End If
 
                 Dim keyDisallowRun As RegistryKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Policies\Explorer\DisallowRun", True)
@@ -461,6 +465,7 @@ Public Class InvenTory
                 Else
                     keyDisallowRun.SetValue(keyname, softname, RegistryValueKind.String)
                 End If
+                keyDisallowRun.Close()
                 MessageBox.Show("Saved")
 
 
@@ -468,7 +473,9 @@ Public Class InvenTory
                 Key.SetValue("DisallowRun", 1, RegistryValueKind.DWord)
                 Dim objDisallowRun As RegistryKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Policies\Explorer\DisallowRun", False)
                 If objDisallowRun Is Nothing Then
-                    Key.CreateSubKey("DisallowRun")
+                    Key.CreateSubKey("DisallowRun").Close()
+                Else
+                    objDisallowRun.Close()
                 End If
 
                 Dim keyDisallowRun As RegistryKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Policies\Explorer\DisallowRun", True)
@@ -479,8 +486,10 @@ Public Class InvenTory
                 Else
                     keyDisallowRun.SetValue(keyname, softname, RegistryValueKind.String)
                 End If
+                keyDisallowRun.Close()
 
             End If
+            Key.Close()
 
 
         Catch f As Exception
@@ -503,15 +512,18 @@ Public Class InvenTory
             If objKey Is Nothing Then
                 Exit Sub
             End If
+            objKey.Close()
 
             ' Access reg key for write operation.
             Dim key As RegistryKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Policies\Explorer\DisallowRun", True)
 
             If key.GetValue(keyname) Is Nothing Then
+                key.Close()
                 Exit Sub
             Else
                 key.DeleteValue(keyname)
             End If
+            key.Close()
         Catch exp As Exception
             MsgBox(exp.Message)
         End Try

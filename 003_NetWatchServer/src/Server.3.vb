@@ -50,7 +50,7 @@ Partial Public Class Server
                 MessageBox.Show("File Transfer Port is Already in Use!", "ObtaZo Netwatch", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "ObtaZo Netwatch", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         'DEMO================
@@ -72,6 +72,7 @@ Partial Public Class Server
 
 
     Public Sub SendMessage2()
+        Dim client As TcpClient = Nothing
         Try
             Dim strServer As String
             strServer = fileTransferClient
@@ -86,7 +87,6 @@ Partial Public Class Server
             '--------------------------------
             'connect to remote server
             '--------------------------------
-            Dim client As TcpClient
             client = New TcpClient()
             client.Connect(serverEndPoint)
             '--------------------------------
@@ -125,6 +125,7 @@ Partial Public Class Server
             writer.Close()
             networkStream.Close()
         Catch ex As Exception
+            If client IsNot Nothing Then client.Close()
             MsgBox(ex.Message)
         End Try
 
@@ -149,7 +150,9 @@ Partial Public Class Server
             rkCurrentUser = Registry.CurrentUser.OpenSubKey("Software\ObtaZo\Netwatch", True)
 
             If rkCurrentUser Is Nothing Then
-                Registry.CurrentUser.CreateSubKey("Software\ObtaZo\Netwatch")
+                Registry.CurrentUser.CreateSubKey("Software\ObtaZo\Netwatch").Close()
+            Else
+                rkCurrentUser.Close()
             End If
             rkCurrentUser = Registry.CurrentUser.OpenSubKey("Software\ObtaZo\Netwatch", True)
 
@@ -369,11 +372,11 @@ Partial Public Class Server
                     writer.WriteLine("###YES###")
                     writer.Flush()
                 ElseIf reqStr.Contains("###MSG###") Then
-                    OutPutBox.Invoke(New ShowMessageCallback(AddressOf Me.ShowMessage), New Object() {reqStr})
+                    OutPutBox.Invoke(New ShowMessageCallback(AddressOf Me.ShowMessage), New Object() {readStr})
                     writer.WriteLine("###OK###")
                     writer.Flush()
                 ElseIf reqStr.Contains("###FILE###") Then
-                    FILENAME = reqStr.Substring(10, (reqStr.Length - 13))
+                    FILENAME = readStr.Substring(10, (readStr.Length - 13))
                     If FILENAME.Contains("\") Then
                         FILENAME = FILENAME.Substring(FILENAME.LastIndexOf("\") + 1, (FILENAME.Length - FILENAME.LastIndexOf("\") - 1))
                     End If
@@ -445,16 +448,16 @@ Partial Public Class Server
                     Using binWriter As New BinaryWriter(originalFileStream)
                         Using binReader As New BinaryReader(networkStream)
                             Dim numBytes As Long
-                            Dim remaining As Integer
+                            Dim remaining As Long
                             Dim buffer(81919) As Byte
                             Dim bytesRead As Integer
                             numBytes = binReader.ReadInt64
-                            remaining = Convert.ToInt32(numBytes)
+                            remaining = numBytes
                             If remaining < 0 Then
                                 Throw New ArgumentOutOfRangeException("numBytes")
                             End If
                             Do While remaining > 0
-                                bytesRead = binReader.Read(buffer, 0, Math.Min(buffer.Length, remaining))
+                                bytesRead = binReader.Read(buffer, 0, Math.Min(CLng(buffer.Length), remaining))
                                 If bytesRead = 0 Then Exit Do
                                 binWriter.Write(buffer, 0, bytesRead)
                                 remaining -= bytesRead
@@ -519,7 +522,9 @@ Partial Public Class Server
             rkCurrentUser = Registry.CurrentUser.OpenSubKey("Software\Policies\Microsoft\Windows\System", True)
 
             If rkCurrentUser Is Nothing Then
-                Registry.CurrentUser.CreateSubKey("Software\Policies\Microsoft\Windows\System")
+                Registry.CurrentUser.CreateSubKey("Software\Policies\Microsoft\Windows\System").Close()
+            Else
+                rkCurrentUser.Close()
             End If
             rkCurrentUser = Registry.CurrentUser.OpenSubKey("Software\Policies\Microsoft\Windows\System", True)
 
@@ -543,7 +548,9 @@ Partial Public Class Server
             rkCurrentUser = Registry.CurrentUser.OpenSubKey("Software\Policies\Microsoft\Windows\System", True)
 
             If rkCurrentUser Is Nothing Then
-                Registry.CurrentUser.CreateSubKey("Software\Policies\Microsoft\Windows\System")
+                Registry.CurrentUser.CreateSubKey("Software\Policies\Microsoft\Windows\System").Close()
+            Else
+                rkCurrentUser.Close()
             End If
             rkCurrentUser = Registry.CurrentUser.OpenSubKey("Software\Policies\Microsoft\Windows\System", True)
 
@@ -562,6 +569,7 @@ Partial Public Class Server
 
     End Sub
     Public Sub SendMessage()
+        Dim tcpClient As TcpClient = Nothing
         Try
             Dim strServer As String
             strServer = Client
@@ -577,7 +585,6 @@ Partial Public Class Server
             '--------------------------------
             'connect to remote server
             '--------------------------------
-            Dim tcpClient As TcpClient
             tcpClient = New TcpClient()
             tcpClient.Connect(serverEndPoint)
             '--------------------------------
@@ -656,6 +663,7 @@ Partial Public Class Server
             writer.Close()
             networkStream.Close()
         Catch ex As Exception
+            If tcpClient IsNot Nothing Then tcpClient.Close()
             MsgBox(ex.Message)
         End Try
 

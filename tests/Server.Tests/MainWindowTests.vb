@@ -36,7 +36,7 @@ Public Class MainWindowTests
         SetClientGlobal("ConnectedToServer", False)
         ClientForm.Invoke(New MethodInvoker(Sub() Ctl(Of TextBox)(ClientForm, "txtMessage").Text = "hello from the client"))
         ClientForm.BeginInvoke(New MethodInvoker(Sub() Ctl(Of Button)(ClientForm, "btnSend").PerformClick()))
-        Assert.True(Ui.WaitFor(Function() Output().Contains(Environment.MachineName.ToUpper() & ": HELLO FROM THE CLIENT"), 20), Output())
+        Assert.True(Ui.WaitFor(Function() Output().Contains(Environment.MachineName & ": hello from the client"), 20), Output())
         Assert.Equal("", ServerApp.UI.Said())
     End Sub
 
@@ -294,8 +294,8 @@ Public Class LoadAloneTests
             w.Write(CLng(data.Length))
             w.Write(data)
         End Using
-        Dim saved As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "Netwatch Received Files", "REPORT.TXT")
-        Assert.True(Ui.WaitFor(Function() Output().Contains("REPORT.TXT is Recived"), 10), Output())
+        Dim saved As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "Netwatch Received Files", "report.txt")
+        Assert.True(Ui.WaitFor(Function() Output().Contains("report.txt is Recived"), 10), Output())
         Assert.Equal(data, File.ReadAllBytes(saved))
         Assert.Contains(" And Saved In ", Output())
         GetType(Server).GetField("listening", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(frmServer, False)
