@@ -22,6 +22,8 @@ isolated() {
 # Each test class runs in a process of its own (the programs' windows and shared state live for a
 # whole process), bounded in time. Mono's X11 driver can hang or crash a process that drives
 # windows from several threads (seen here): such a run, one with no summary, is tried once more.
+# A crashed run can leave a process behind (Mono forks one to report the crash) that never ends:
+# the run writes to a file, not a pipe, and what is left of its process group is ended after it.
 for proj in tests/*/*.Tests.vbproj; do
   dir=$(dirname "$proj")
   name=$(basename "$proj" .vbproj)
@@ -31,8 +33,11 @@ for proj in tests/*/*.Tests.vbproj; do
   for class in $classes; do
     for try in 1 2 3; do
       out=$(mktemp)
-      timeout -k 10 300 bash -c "$(declare -f isolated); isolated mono '$runner' '$dll' -class '$ns.$class' -parallel none -noshadow" 2>&1 | tee "$out"
-      rc=${PIPESTATUS[0]}
+      timeout -k 10 300 bash -c "$(declare -f isolated); isolated mono '$runner' '$dll' -class '$ns.$class' -parallel none -noshadow" >"$out" 2>&1 &
+      tpid=$!
+      wait $tpid; rc=$?
+      kill -KILL -- -$tpid 2>/dev/null
+      cat "$out"
       line=$(grep -E "^ *$name +Total: " "$out" | tail -1)
       rm -f "$out"
       [ -n "$line" ] && break
