@@ -166,9 +166,10 @@ Imports System.IO
         End Try
 
         ' The client is installed in the folder of this library, wherever the user put it.
-        If IO.File.Exists(IO.Path.Combine(IO.Path.GetDirectoryName(Me.GetType.Assembly.Location), "NetWatchClient.exe")) Then
+        Dim clientExe As String = IO.Path.Combine(IO.Path.GetDirectoryName(Me.GetType.Assembly.Location), "NetWatchClient.exe")
+        If IO.File.Exists(clientExe) Then
 
-            Process.Start(IO.Path.Combine(IO.Path.GetDirectoryName(Me.GetType.Assembly.Location), "NetWatchClient.exe"))
+            Process.Start(clientExe)
 
         End If
 
