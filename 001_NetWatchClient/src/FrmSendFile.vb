@@ -9,11 +9,11 @@ Imports System.DirectoryServices
 ''' thread: it walks the computer entries under DirectoryEntry1 and asks each one over OutGoingPort
 ''' whether it is the server, storing the answer in the shared ServerName. btnsend_Click then hands
 ''' the file to CLIENT on FilePort. SendFileStart instead performs its own handshake over
-''' OutGoingPort and, on an "###OK###" reply, starts SendfILE on TRFILE. SendfILE streams the file
+''' OutGoingPort and, on an "###OK###" reply, starts SendFile on trFile. SendFile streams the file
 ''' with a length prefix and switches the form's controls back through Invoke.
 ''' </summary>
 Public Class FrmSendFile
-    Private TRFILE As Thread
+    Private trFile As Thread
     Public Delegate Sub ShowProgress()
     Public Delegate Sub FinishProgress()
     Private Sub btnBroswe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBroswe.Click
@@ -92,7 +92,7 @@ Public Class FrmSendFile
 
 
 
-        ' This path never runs DisableProgess, so only the start entry is logged before the form
+        ' This path never runs DisableProgress, so only the start entry is logged before the form
         ' closes.
         frmcleint.OutputBox.Text = frmcleint.OutputBox.Text & vbNewLine & "File " & txtFileName.Text & " To Server Started"
 
@@ -140,11 +140,11 @@ Public Class FrmSendFile
             ' Nothing when the connection closes, means no transfer starts.
             mTcpRead = reader.ReadLine()
             If (mTcpRead = "###OK###") Then
-                TRFILE = New System.Threading.Thread(AddressOf SendfILE)
-                TRFILE.Start()
+                trFile = New System.Threading.Thread(AddressOf SendFile)
+                trFile.Start()
 
             End If
-            ' The handshake connection is closed right after TRFILE starts, because SendfILE opens
+            ' The handshake connection is closed right after trFile starts, because SendFile opens
             ' its own connection on FilePort. An error closes it and is shown.
             reader.Close()
             writer.Close()
@@ -216,7 +216,7 @@ Public Class FrmSendFile
     ''' <summary>
     ''' Target of FinishProgress. It logs the completion, resets the controls and closes the form.
     ''' </summary>
-    Private Sub DisableProgess()
+    Private Sub DisableProgress()
 
         frmcleint.OutputBox.Text = frmcleint.OutputBox.Text & vbNewLine & " Sent To Server" & txtFileName.Text
         ProgressBar1.Visible = False
@@ -226,13 +226,13 @@ Public Class FrmSendFile
         txtFileName.Text = ""
         Me.Close()
     End Sub
-    Public Sub SendfILE()
+    Public Sub SendFile()
 
 
         Dim serverIP As String = ServerName
         Dim port As Int32 = FilePort
         Try
-            ' SendfILE normally runs on TRFILE, so InvokeRequired is true there. The Else branch
+            ' SendFile normally runs on trFile, so InvokeRequired is true there. The Else branch
             ' repeats ShowProgressBar for direct calls.
             If Me.InvokeRequired Then
                 Me.Invoke(New ShowProgress(AddressOf ShowProgressBar))
@@ -269,7 +269,7 @@ Public Class FrmSendFile
                 sClient.Close()
             End Using
             If Me.InvokeRequired Then
-                Me.Invoke(New FinishProgress(AddressOf DisableProgess))
+                Me.Invoke(New FinishProgress(AddressOf DisableProgress))
             Else
                 ProgressBar1.Visible = False
                 Label1.Visible = False

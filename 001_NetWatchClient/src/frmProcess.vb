@@ -7,12 +7,12 @@
 Public Class frmProcess
 
     Private Sub frmProcess_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        GeAllProcess()
+        GetAllProcess()
     End Sub
     ''' <summary>
     ''' Clears the grid first, so each call replaces the list rather than appending to it.
     ''' </summary>
-    Private Sub GeAllProcess()
+    Private Sub GetAllProcess()
         dtgProcess.Rows.Clear()
         Dim RunningParentProcesses As System.Diagnostics.Process()
         Dim RunningProcesses As System.Diagnostics.Process()
@@ -62,7 +62,7 @@ Public Class frmProcess
     ''' Looks each process up again by name, so same-named processes are found repeatedly; a row is
     ''' added only if no grid row already has that ID in column 0.
     ''' </summary>
-    Private Sub GeAllProcessW()
+    Private Sub GetAllProcessW()
         dtgProcess.Rows.Clear()
         Dim RunningParentProcesses As System.Diagnostics.Process()
         Dim RunningProcesses As System.Diagnostics.Process()
@@ -128,7 +128,7 @@ Public Class frmProcess
                 Dim a As Integer
                 For a = 0 To 5000
                 Next
-                GeAllProcess()
+                GetAllProcess()
 
             Catch
                 MessageBox.Show("Error Occured")

@@ -34,7 +34,7 @@ Public Module Connection
     Public ListDesktop As List(Of String)
     Public trSendMessage As Thread
     Public frmServer As Server
-    Public Uno_CLIENT As UNOLibs.Net.ClientClass
+    Public UnoClient As UNOLibs.Net.ClientClass
 
     ''' <summary>"Y" while the licence is a demo, "N" once registered.</summary>
     Public demo As String

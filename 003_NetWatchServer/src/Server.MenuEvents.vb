@@ -117,7 +117,7 @@ Partial Public Class Server
                     AllFiles(0) = dlg.FileName
                     Dim send As New Threading.Thread(Sub()
                                                          Try
-                                                             Uno_CLIENT.SendFiles(host, FilePort, AllFiles)
+                                                             UnoClient.SendFiles(host, FilePort, AllFiles)
                                                              OutPutBox.Invoke(New ShowMessageCallback_Uno(AddressOf Me.ShowMessage_Uno), New Object() {"File " & AllFiles(0) & " Sent To " & host})
                                                          Catch ex As Exception
                                                              MsgBox(ex.Message)

@@ -58,7 +58,7 @@ Partial Public Class Server
             Dim s As New frmDemoDisplay
             s.ShowDialog()
         End If
-        Uno_CLIENT = New ClientClass
+        UnoClient = New ClientClass
     End Sub
 
     Private Sub OnDiagnosticMessage(ByVal Args As String) Handles Server1.DiagnosticMessage 'Fires when a diagnostic message is raised.
@@ -384,7 +384,7 @@ Partial Public Class Server
                     FILENAME = Path.GetFileName(FILENAME)
                     writer.WriteLine("###OK###")
                     writer.Flush()
-                    trFile = New Threading.Thread(AddressOf ListenToServerFOR_fiLE)
+                    trFile = New Threading.Thread(AddressOf ListenForFile)
                     trFile.Start()
                 Else
                     writer.WriteLine("###NO###")
@@ -403,7 +403,7 @@ Partial Public Class Server
         server.Stop()
     End Sub
 
-    Public Sub ListenToServerFOR_fiLE()
+    Public Sub ListenForFile()
         Dim hostEntry As IPHostEntry
         'Dns.GetHostName() gets the host name of the local computer
         hostEntry = Dns.Resolve(Dns.GetHostName())

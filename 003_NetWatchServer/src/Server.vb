@@ -101,7 +101,7 @@ Partial Public Class Server
     ''' argument array whose count and types match the target at run time. A mismatch fails only
     ''' when the call is made.
     ''' </summary>
-    Dim DELfILLaCTIVE As [Delegate]
+    Dim DelFillActive As [Delegate]
 #End Region
 
     ''' <summary>
