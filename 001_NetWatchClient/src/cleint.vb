@@ -7,7 +7,7 @@
 ''' other windows.
 ''' </summary>
 Public Class cleint
-    Private WithEvents Server1 As UNOLibs.Net.ServerClass
+    Private WithEvents FileServer As UNOLibs.Net.ServerClass
     Private listener As TcpListener
     Private tr As Threading.Thread
     Private exiting As Boolean = False
@@ -26,8 +26,8 @@ Public Class cleint
             Directory.CreateDirectory(received)
         End If
         Try
-            Server1 = New UNOLibs.Net.ServerClass(FilePort, True, "c:\")
-            Server1.IncomingPath = received & "\"
+            FileServer = New UNOLibs.Net.ServerClass(FilePort, True, "c:\")
+            FileServer.IncomingPath = received & "\"
         Catch ex As SocketException
             MessageBox.Show("File Transfer Port is Already in Use!", "ObtaZo Netwatch", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -204,11 +204,11 @@ Public Class cleint
         End If
     End Sub
 
-    Private Sub OnDiagnosticMessage(ByVal Args As String) Handles Server1.DiagnosticMessage
+    Private Sub OnDiagnosticMessage(ByVal Args As String) Handles FileServer.DiagnosticMessage
         ShowMessage(Args)
     End Sub
 
-    Private Sub OnIncomingMessage(ByVal Args As UNOLibs.Net.ServerClass.InMessEvArgs) Handles Server1.IncomingMessage
+    Private Sub OnIncomingMessage(ByVal Args As UNOLibs.Net.ServerClass.InMessEvArgs) Handles FileServer.IncomingMessage
         ShowMessage(Dns.Resolve(Args.senderIP.ToString).HostName & " : " & Args.message)
     End Sub
 

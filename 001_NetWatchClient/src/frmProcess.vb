@@ -15,7 +15,6 @@ Public Class frmProcess
     Private Sub GetAllProcess()
         dtgProcess.Rows.Clear()
         Dim RunningParentProcesses As System.Diagnostics.Process()
-        Dim RunningProcesses As System.Diagnostics.Process()
 
         RunningParentProcesses = System.Diagnostics.Process.GetProcesses()
         Dim i As Integer
@@ -43,17 +42,16 @@ Public Class frmProcess
             End If
             ' Keeps Process.ToString from its 28th character on, lowercased; with a space and the
             ' working set it forms the Memory cell.
-            Dim Rem1 As String = CStr(r.ToString.Remove(0, 27)).ToLower()
-            Dim Rem2 As String = " "
+            Dim shownName As String = r.ToString.Remove(0, 27).ToLower()
             
             ' Kilobytes with at least four digits: 5,242,880 bytes gives "5,120 K", and 524,288
             ' bytes gives "0,512 K".
-            Dim Rem3 As String = CStr((r.WorkingSet64 / 1024).ToString("0,000")) & " K"
-            Dim Rem4 As String = r.MainWindowTitle
-            If (Rem4.Length > 254) Then
-                Rem4 = Rem4.Substring(0, 254)
+            Dim memory As String = (r.WorkingSet64 / 1024).ToString("0,000") & " K"
+            Dim title As String = r.MainWindowTitle
+            If (title.Length > 254) Then
+                title = title.Substring(0, 254)
             End If
-            Dim row As String() = New String() {CStr(r.Id), Name, ProcessorTime, Rem1 & Rem2 & Rem3, Rem4}
+            Dim row As String() = New String() {CStr(r.Id), Name, ProcessorTime, shownName & " " & memory, title}
             dtgProcess.Rows.Add(row)
         Next
 
@@ -65,7 +63,6 @@ Public Class frmProcess
     Private Sub GetAllProcessW()
         dtgProcess.Rows.Clear()
         Dim RunningParentProcesses As System.Diagnostics.Process()
-        Dim RunningProcesses As System.Diagnostics.Process()
 
         RunningParentProcesses = System.Diagnostics.Process.GetProcesses()
         Dim i As Integer
@@ -88,14 +85,13 @@ Public Class frmProcess
                 If ProcessorTime = "0" Then
                     Continue For
                 End If
-                Dim Rem1 As String = CStr(RC.ToString.Remove(0, 27)).ToLower()
-                Dim Rem2 As String = " "
-                Dim Rem3 As String = CStr((RC.WorkingSet64 / 1024).ToString("0,000")) & " K"
-                Dim Rem4 As String = RC.MainWindowTitle
-                If (Rem4.Length > 254) Then
-                    Rem4 = Rem4.Substring(0, 254)
+                Dim shownName As String = RC.ToString.Remove(0, 27).ToLower()
+                Dim memory As String = (RC.WorkingSet64 / 1024).ToString("0,000") & " K"
+                Dim title As String = RC.MainWindowTitle
+                If (title.Length > 254) Then
+                    title = title.Substring(0, 254)
                 End If
-                Dim row As String() = New String() {RC.Id.ToString, Name, ProcessorTime, Rem1 & Rem2 & Rem3, Rem4}
+                Dim row As String() = New String() {RC.Id.ToString, Name, ProcessorTime, shownName & " " & memory, title}
                 Dim Exists As Boolean = False
                 For h As Integer = 0 To dtgProcess.RowCount - 1
                     If (dtgProcess.Rows(h).Cells(0).Value.ToString() = RC.Id.ToString()) Then

@@ -36,19 +36,19 @@ Public Class LanguageSetting
 
         End If
 
-        Dim father As Microsoft.Win32.RegistryKey
+        Dim obtazoKey As Microsoft.Win32.RegistryKey
 
         Try
 
-            father = Registry.CurrentUser.OpenSubKey("SOFTWARE\ObtaZo", True)
+            obtazoKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\ObtaZo", True)
 
-            If father.GetValue("Language") = "" Then
+            If obtazoKey.GetValue("Language") = "" Then
 
-                father.SetValue("Language", lang)
+                obtazoKey.SetValue("Language", lang)
 
             End If
 
-            father.Close()
+            obtazoKey.Close()
 
         Catch ex As Exception
 

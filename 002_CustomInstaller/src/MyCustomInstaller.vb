@@ -65,32 +65,32 @@ Imports System.IO
         '#5900
         '#5901
 
-        Dim father As RegistryKey = Nothing
+        Dim netwatchKey As RegistryKey = Nothing
 
         Try
 
-            father = Registry.CurrentUser.OpenSubKey("Software\ObtaZo\Netwatch", True)
+            netwatchKey = Registry.CurrentUser.OpenSubKey("Software\ObtaZo\Netwatch", True)
 
-            If father Is Nothing Then
+            If netwatchKey Is Nothing Then
 
                 Registry.CurrentUser.CreateSubKey("Software\ObtaZo\Netwatch").Close()
 
             Else
 
-                father.Close()
+                netwatchKey.Close()
 
             End If
 
-            father = Registry.CurrentUser.OpenSubKey("Software\ObtaZo\Netwatch", True)
+            netwatchKey = Registry.CurrentUser.OpenSubKey("Software\ObtaZo\Netwatch", True)
 
-            father.SetValue("IPort", "63001", RegistryValueKind.String)
-            father.SetValue("OPort", "63002", RegistryValueKind.String)
-            father.SetValue("file", "5900", RegistryValueKind.String)
-            father.SetValue("desk", "5901", RegistryValueKind.String)
+            netwatchKey.SetValue("IPort", "63001", RegistryValueKind.String)
+            netwatchKey.SetValue("OPort", "63002", RegistryValueKind.String)
+            netwatchKey.SetValue("file", "5900", RegistryValueKind.String)
+            netwatchKey.SetValue("desk", "5901", RegistryValueKind.String)
 
             Try
 
-                father.DeleteValue("pwval")
+                netwatchKey.DeleteValue("pwval")
 
             Catch ex As Exception
 
@@ -102,11 +102,11 @@ Imports System.IO
 
         Finally
 
-            If father Is Nothing Then
+            If netwatchKey Is Nothing Then
 
             Else
 
-                father.Close()
+                netwatchKey.Close()
 
             End If
 

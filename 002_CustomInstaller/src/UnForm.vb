@@ -1,24 +1,24 @@
 Imports Microsoft.Win32
 Public Class UnForm
 
-    Dim i As Integer
+    Dim attempts As Integer
 
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
 
-        i += 1
+        attempts += 1
 
         ValidateUninstall = False
 
         Dim password As String
-        Dim father As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\ObtaZo\Netwatch", True)
+        Dim netwatchKey As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\ObtaZo\Netwatch", True)
 
-        If father Is Nothing Then
+        If netwatchKey Is Nothing Then
 
             password = HashPassword("admin")
 
         Else
 
-            Dim str As Object = father.GetValue("pwval")
+            Dim str As Object = netwatchKey.GetValue("pwval")
 
             If str Is Nothing Then
 
@@ -29,7 +29,7 @@ Public Class UnForm
 
             End If
 
-            father.Close()
+            netwatchKey.Close()
 
         End If
 
@@ -40,7 +40,7 @@ Public Class UnForm
 
             ValidateUninstall = False
 
-            If i >= 3 Then
+            If attempts >= 3 Then
 
                 Me.Close()
 

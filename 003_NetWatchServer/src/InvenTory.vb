@@ -77,8 +77,8 @@ Public Class InvenTory
         For i = 0 To ds.Tables(0).Rows.Count - 1
             ' Columns 3 and 4 of the Inventory row become the Information Name and Information
             ' Value cells; earlier columns hold the domain, computer and group keys.
-            Dim row2 As String() = New String() {ds.Tables(0).Rows(i).Item(3).ToString, ds.Tables(0).Rows(i).Item(4).ToString}
-            dtgInfo.Rows.Add(row2)
+            Dim row As String() = New String() {ds.Tables(0).Rows(i).Item(3).ToString, ds.Tables(0).Rows(i).Item(4).ToString}
+            dtgInfo.Rows.Add(row)
         Next
         ' An empty result opens the search dialog through the Refresh handler, which then reloads
         ' System Information by calling back into this method. The dialog therefore appears again
@@ -109,8 +109,8 @@ Public Class InvenTory
         dtGInstalledSoft.Rows.Clear()
         Dim i As Integer
         For i = 0 To ds.Tables(0).Rows.Count - 1
-            Dim row2 As String() = New String() {ds.Tables(0).Rows(i).Item(2).ToString, ds.Tables(0).Rows(i).Item(3).ToString, ds.Tables(0).Rows(i).Item(4).ToString, ds.Tables(0).Rows(i).Item(5).ToString, ds.Tables(0).Rows(i).Item(6).ToString}
-            dtGInstalledSoft.Rows.Add(row2)
+            Dim row As String() = New String() {ds.Tables(0).Rows(i).Item(2).ToString, ds.Tables(0).Rows(i).Item(3).ToString, ds.Tables(0).Rows(i).Item(4).ToString, ds.Tables(0).Rows(i).Item(5).ToString, ds.Tables(0).Rows(i).Item(6).ToString}
+            dtGInstalledSoft.Rows.Add(row)
         Next
     End Sub
     ''' <summary>
@@ -132,8 +132,8 @@ Public Class InvenTory
         dtgProcess.Rows.Clear()
         Dim i As Integer
         For i = 0 To ds.Tables(0).Rows.Count - 1
-            Dim row2 As String() = New String() {ds.Tables(0).Rows(i).Item(2).ToString, ds.Tables(0).Rows(i).Item(3).ToString, ds.Tables(0).Rows(i).Item(4).ToString}
-            dtgProcess.Rows.Add(row2)
+            Dim row As String() = New String() {ds.Tables(0).Rows(i).Item(2).ToString, ds.Tables(0).Rows(i).Item(3).ToString, ds.Tables(0).Rows(i).Item(4).ToString}
+            dtgProcess.Rows.Add(row)
         Next
     End Sub
 
@@ -238,8 +238,8 @@ Public Class InvenTory
             If ds.Tables(0).Rows(i).Item(5).ToString = "" Then
                 Continue For
             End If
-            Dim row2 As String() = New String() {ds.Tables(0).Rows(i).Item(5).ToString, "Running", ds.Tables(0).Rows(i).Item(2).ToString}
-            dtgRunningApplication.Rows.Add(row2)
+            Dim row As String() = New String() {ds.Tables(0).Rows(i).Item(5).ToString, "Running", ds.Tables(0).Rows(i).Item(2).ToString}
+            dtgRunningApplication.Rows.Add(row)
         Next
 
     End Sub

@@ -28,20 +28,20 @@ Public Class SearchComputer
         ' Empties the table first, so after a run it holds only this run's computers.
         ClearComputerList()
 
-        Dim reg As System.DirectoryServices.DirectoryEntry
+        Dim computer As System.DirectoryServices.DirectoryEntry
         Dim strIP As String
-        Dim objErr As System.Net.IPHostEntry
+        Dim hostEntry As System.Net.IPHostEntry
 
-        For Each reg In DrComputer.Children
+        For Each computer In DrComputer.Children
             Application.DoEvents()
             ' Uses the first resolved address; a computer whose name does not resolve is kept with none.
             Try
-                objErr = System.Net.Dns.GetHostEntry(reg.Name)
-                strIP = objErr.AddressList(0).ToString
+                hostEntry = System.Net.Dns.GetHostEntry(computer.Name)
+                strIP = hostEntry.AddressList(0).ToString
             Catch ex As System.Net.Sockets.SocketException
                 strIP = ""
             End Try
-            InsertComputer(Connection.m_local_domain_name, reg.Name, strIP)
+            InsertComputer(Connection.m_local_domain_name, computer.Name, strIP)
         Next
 
         Me.Close()

@@ -15,7 +15,7 @@ Partial Public Class Server
     ''' WithEvents lets this form handle the library object's events through Handles clauses; the
     ''' field is Nothing until something assigns it.
     ''' </summary>
-    Private WithEvents Server1 As UNOLibs.Net.ServerClass
+    Private WithEvents FileServer As UNOLibs.Net.ServerClass
 
     ''' <summary>
     ''' Shutdown order matters here: the worker thread is stopped first, then the timer, and only

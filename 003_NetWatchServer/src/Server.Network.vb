@@ -42,8 +42,8 @@ Partial Public Class Server
         tr.Start()
         SplitContainer1.Panel2Collapsed = True
         Try
-            Server1 = New ServerClass(FilePort, True, "c:\") 'initializes the server object
-            Server1.IncomingPath = System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Netwatch Received Files\" 'defines the folder to write incomming files
+            FileServer = New ServerClass(FilePort, True, "c:\") 'initializes the server object
+            FileServer.IncomingPath = System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Netwatch Received Files\" 'defines the folder to write incomming files
 
         Catch ex As System.Net.Sockets.SocketException
             If ex.ErrorCode = "10048" Then
@@ -61,17 +61,17 @@ Partial Public Class Server
         UnoClient = New ClientClass
     End Sub
 
-    Private Sub OnDiagnosticMessage(ByVal Args As String) Handles Server1.DiagnosticMessage 'Fires when a diagnostic message is raised.
+    Private Sub OnDiagnosticMessage(ByVal Args As String) Handles FileServer.DiagnosticMessage 'Fires when a diagnostic message is raised.
 
         OutPutBox.Invoke(New ShowMessageCallback_Uno(AddressOf Me.ShowMessage_Uno), New Object() {Args})
         If Args = "File transfer session terminated OK" Then
-            Dim sendThread As New System.Threading.Thread(AddressOf Me.SendMessage2)
+            Dim sendThread As New System.Threading.Thread(AddressOf Me.SendTransferCompleted)
             sendThread.Start()
         End If
     End Sub
 
 
-    Public Sub SendMessage2()
+    Public Sub SendTransferCompleted()
         Dim client As TcpClient = Nothing
         Try
             Dim strServer As String
@@ -136,7 +136,7 @@ Partial Public Class Server
     End Sub
 
 
-    Private Sub OnIncomingMessage(ByVal Args As ServerClass.InMessEvArgs) Handles Server1.IncomingMessage 'fires when a message is recived
+    Private Sub OnIncomingMessage(ByVal Args As ServerClass.InMessEvArgs) Handles FileServer.IncomingMessage 'fires when a message is recived
         Dim strd As String
         strd = Dns.Resolve(Args.senderIP.ToString).HostName & " " & ":" & " " & Args.message
         fileTransferClient = Dns.Resolve(Args.senderIP.ToString).HostName

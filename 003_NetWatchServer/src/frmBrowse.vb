@@ -41,8 +41,8 @@ Public Class frmBrowse
     Private Sub SearchComputers()
         ' This method runs off the UI thread, so the form is changed only through Invoke.
         Me.Invoke(New ShowProgress(AddressOf Me.ShowBar))
-        l = 0
-        m = 0
+        probesStarted = 0
+        probesEnded = 0
         DrComputer.Path = "WinNT://" & m_local_domain_name
         ' The WinNT provider lists every kind of domain object, so the filter keeps only computer
         ' entries.
@@ -53,7 +53,7 @@ Public Class frmBrowse
             ' The server's own machine is never probed.
             If dr.Name = m_local_computer_name Then
             Else
-                l += 1
+                probesStarted += 1
                 trComputer = New System.Threading.Thread(New System.Threading.ThreadStart(AddressOf SendMessage))
                 trComputer.Name = dr.Name
                 ' Background threads do not keep the process alive after the form and application
@@ -64,13 +64,13 @@ Public Class frmBrowse
         Next
 
         ' Waits until every probe has ended, answered or not.
-        Do While m < l
+        Do While probesEnded < probesStarted
             Threading.Thread.Sleep(10)
         Loop
         Me.Invoke(New DisableProgress(AddressOf Me.HideBar))
         MessageBox.Show("Search Completed")
     End Sub
-    Private l, m As Integer
+    Private probesStarted, probesEnded As Integer
     Public Sub SendMessage()
         Dim tcpClient As TcpClient = Nothing
         Try
@@ -98,9 +98,9 @@ Public Class frmBrowse
             If strResponse = "###OK###" Then
                 ' Grid rows may only be added on the UI thread, hence Invoke.
                 dtgClient.Invoke(New UpdateActiveList(AddressOf UpdateList), strCName)
-                Threading.Interlocked.Increment(m)
+                Threading.Interlocked.Increment(probesEnded)
             Else
-                Threading.Interlocked.Increment(m)
+                Threading.Interlocked.Increment(probesEnded)
             End If
             streamRead.Close()
             streamSend.Close()
@@ -109,7 +109,7 @@ Public Class frmBrowse
         Catch ex As Exception
             ' A computer that doesn't resolve, answer or reply still counts as probed.
             If tcpClient IsNot Nothing Then tcpClient.Close()
-            Threading.Interlocked.Increment(m)
+            Threading.Interlocked.Increment(probesEnded)
         End Try
     End Sub
     Private Sub UpdateList(ByVal host As String)
@@ -176,7 +176,7 @@ Public Class frmBrowse
         trSearch.Start()
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+    Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         If trSearch Is Nothing Then Exit Sub
         ' Only the search thread is aborted; probe threads already started keep running.
         If trSearch.IsAlive Then trSearch.Abort()
