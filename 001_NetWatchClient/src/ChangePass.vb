@@ -50,8 +50,7 @@ Public Class ChangePass
                 objRegistryKey.Close()
             End If
             objRegistryKey = Registry.CurrentUser.OpenSubKey("Software\ObtaZo\Netwatch", True)
-            Dim pass As String = txtNewPass.Text
-            objRegistryKey.SetValue("pwval", HashPassword(pass), RegistryValueKind.String)
+            objRegistryKey.SetValue("pwval", HashPassword(txtNewPass.Text), RegistryValueKind.String)
             MessageBox.Show("Successfully Password Changed", "ObtaZo NetWatch", MessageBoxButtons.OK, MessageBoxIcon.Information)
             txtNewPass.Text = ""
             txtConPass.Text = ""

@@ -55,7 +55,7 @@ Public Class FrmSendFile
             Return
 
         End If
-        ' ConnectedToServer is global, and the shown code only ever sets it to True, so once a
+        ' ConnectedToServer is global, and the code only ever sets it to True, so once a
         ' server is found, later sends skip discovery.
         If ConnectedToServer = False Then
 
@@ -77,7 +77,6 @@ Public Class FrmSendFile
                 Return
 
             End If
-        Else
         End If
 
 
@@ -120,14 +119,11 @@ Public Class FrmSendFile
                 Return
 
             End If
-        Else
         End If
 
-        Dim serverIP As String = ServerName
-        Dim port As Int32 = OutGoingPort
         Dim client As TcpClient = Nothing
         Try
-            client = New TcpClient(serverIP, port)
+            client = New TcpClient(ServerName, OutGoingPort)
             Dim networkStream As NetworkStream = client.GetStream()
             Dim writer As StreamWriter = New StreamWriter(networkStream)
             Dim reader As StreamReader = New StreamReader(networkStream)
@@ -135,11 +131,9 @@ Public Class FrmSendFile
             ' "###FILE###C:\a.txt###".
             writer.WriteLine("###FILE###" & txtFileName.Text & "###")
             writer.Flush()
-            Dim mTcpRead As String
             ' Blocks until the server sends a line. Any reply other than "###OK###", including
             ' Nothing when the connection closes, means no transfer starts.
-            mTcpRead = reader.ReadLine()
-            If (mTcpRead = "###OK###") Then
+            If reader.ReadLine() = "###OK###" Then
                 trFile = New System.Threading.Thread(AddressOf SendFile)
                 trFile.Start()
 
@@ -168,12 +162,8 @@ Public Class FrmSendFile
             Dim tcpClient As TcpClient = Nothing
             Try
 
-                Dim host As IPHostEntry, ip As IPAddress
-                host = Dns.Resolve(Machine.Name)
-                ip = host.AddressList(0)
-                Dim ipEndpoint As New IPEndPoint(ip, OutGoingPort)
                 tcpClient = New TcpClient()
-                tcpClient.Connect(ipEndpoint)
+                tcpClient.Connect(New IPEndPoint(Dns.Resolve(Machine.Name).AddressList(0), OutGoingPort))
                 Dim networkStream As NetworkStream = tcpClient.GetStream()
                 Dim writer As StreamWriter = New StreamWriter(networkStream)
                 writer.WriteLine("###Are You My Server###")
@@ -228,9 +218,6 @@ Public Class FrmSendFile
     End Sub
     Public Sub SendFile()
 
-
-        Dim serverIP As String = ServerName
-        Dim port As Int32 = FilePort
         Try
             ' SendFile normally runs on trFile, so InvokeRequired is true there. The Else branch
             ' repeats ShowProgressBar for direct calls.
@@ -246,9 +233,7 @@ Public Class FrmSendFile
             End If
 
             Dim sClient As TcpClient
-            Dim nsStream As NetworkStream
-            sClient = New TcpClient(serverIP, port)
-            nsStream = sClient.GetStream
+            sClient = New TcpClient(ServerName, FilePort)
             ' The text box belongs to the form's thread.
             Dim filename As String = CStr(Me.Invoke(New Func(Of String)(Function() txtFileName.Text)))
             Using fcStream As NetworkStream = sClient.GetStream

@@ -56,7 +56,6 @@ Public Class InvenTory
         Dim cmd As New OleDbCommand
         cmd.CommandType = CommandType.Text
         cmd.Connection = cn
-        Dim GrpNm As String = "Operating System"
         ' OLE DB binds the ? placeholders by position, not by name, so the three AddWithValue
         ' calls must stay in this order; the "@" names are only labels.
         cmd.CommandText = "select * from Inventory where DomainName=? and ComputerName=? and GroupName=?"
@@ -357,13 +356,8 @@ Public Class InvenTory
         Try
 
 
-            Dim clientName As String = Connection.Client
-            Dim portnr As Integer = IncomingPort
-            Dim dnsHost As IPHostEntry = Dns.Resolve(clientName)
-            Dim ipAddr As IPAddress = dnsHost.AddressList(0)
-            Dim server As New IPEndPoint(ipAddr, portnr)
             client = New TcpClient
-            client.Connect(server)
+            client.Connect(New IPEndPoint(Dns.Resolve(Connection.Client).AddressList(0), IncomingPort))
             Dim netStream As System.Net.Sockets.NetworkStream = client.GetStream
 
             Dim streamWriter As New StreamWriter(netStream)
@@ -384,13 +378,10 @@ Public Class InvenTory
             streamWriter.Flush()
             Dim streamReader As IO.StreamReader = New IO.StreamReader(netStream)
 
-            Dim str As String = streamReader.ReadLine
             ' Only the exact line ###OK### produces a confirmation; any other reply, or the stream
             ' closing, ends quietly.
-            If str = "###OK###" Then
+            If streamReader.ReadLine = "###OK###" Then
                 MsgBox("Operation Performed!!!", MsgBoxStyle.Information, "Accepted by client")
-            Else
-
             End If
             streamReader.Close()
             streamWriter.Close()

@@ -19,9 +19,7 @@ Partial Public Class Server
 
     Private Sub Server_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'SHOWHTML HELP FILE!!!!!
-        Dim fname As String
-        fname = Application.StartupPath() & "\App_Help\Netwatch Server.chm"
-        HelpProvider1.HelpNamespace = fname
+        HelpProvider1.HelpNamespace = Application.StartupPath() & "\App_Help\Netwatch Server.chm"
         'All Received  Files
         If Not Directory.Exists(System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Netwatch Received Files") Then
             Directory.CreateDirectory(System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Netwatch Received Files")
@@ -35,7 +33,7 @@ Partial Public Class Server
         lstClientLook.Visible = False
         activePanel.Visible = False
         ListDesktop = New List(Of String)
-        Dim getinfo As Boolean = GetLocalComputerInfo()
+        GetLocalComputerInfo()
         Call Connect()
         FillComputerList()
         tr = New Threading.Thread(AddressOf ListenToClients)
@@ -46,7 +44,7 @@ Partial Public Class Server
             FileServer.IncomingPath = System.Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Netwatch Received Files\" 'defines the folder to write incomming files
 
         Catch ex As System.Net.Sockets.SocketException
-            If ex.ErrorCode = "10048" Then
+            If ex.ErrorCode = SocketError.AddressAlreadyInUse Then
                 MessageBox.Show("File Transfer Port is Already in Use!", "ObtaZo Netwatch", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         Catch ex As Exception
@@ -74,21 +72,11 @@ Partial Public Class Server
     Public Sub SendTransferCompleted()
         Dim client As TcpClient = Nothing
         Try
-            Dim strServer As String
-            strServer = fileTransferClient
-            Dim port As Int32
-            port = IncomingPort
-            Dim HostEntry As IPHostEntry
-            HostEntry = Dns.Resolve(strServer)
-            Dim ipAddr As IPAddress
-            ipAddr = HostEntry.AddressList(0)
-            Dim serverEndPoint As IPEndPoint
-            serverEndPoint = New IPEndPoint(ipAddr, port)
             '--------------------------------
             'connect to remote server
             '--------------------------------
             client = New TcpClient()
-            client.Connect(serverEndPoint)
+            client.Connect(New IPEndPoint(Dns.Resolve(fileTransferClient).AddressList(0), IncomingPort))
             '--------------------------------
 
             '--------------------------------
@@ -99,10 +87,7 @@ Partial Public Class Server
 
             Dim writer As StreamWriter
             writer = New StreamWriter(networkStream)
-            Dim sendStr As String
-            sendStr = "###MESSAGE###" & "File Transfer Completed "
-
-            writer.WriteLine(sendStr)
+            writer.WriteLine("###MESSAGE###" & "File Transfer Completed ")
             writer.Flush()
             '--------------------------------
 
@@ -111,15 +96,7 @@ Partial Public Class Server
             '--------------------------------
             Dim reader As StreamReader
             reader = New StreamReader(networkStream)
-            Dim res As String
-
-            res = reader.ReadLine()
-
-            If res = "###OK###" Then
-
-            Else
-
-            End If
+            reader.ReadLine()
 
             reader.Close()
             writer.Close()
@@ -226,13 +203,13 @@ Partial Public Class Server
         lstActive.Items.Clear()
         Dim i As Integer
         For i = 0 To activeList.Count - 1
-            Dim itm As New ListViewItem(activeList(i).ToString, 0)
+            Dim itm As New ListViewItem(activeList(i), 0)
             Dim cmd As OleDbCommand = New OleDbCommand
             cmd.CommandType = CommandType.Text
             cmd.Connection = cn
             cmd.CommandText = "select IPAddress from allComp where DomainName=? and ComputerName=?"
             cmd.Parameters.AddWithValue("@DomainName", If(m_local_domain_name, ""))
-            cmd.Parameters.AddWithValue("@ComputerName", activeList(i).ToString)
+            cmd.Parameters.AddWithValue("@ComputerName", activeList(i))
             Dim ip As String
             If cn.State = ConnectionState.Closed Then
                 cn.Open()
@@ -331,17 +308,8 @@ Partial Public Class Server
 
     Private Sub ListenToClients()
 
-        Dim hostEntry As IPHostEntry
-        'Dns.GetHostName() gets the host name of the local computer
-        hostEntry = Dns.Resolve(Dns.GetHostName())
-        Dim ipAddr As IPAddress
-        ipAddr = hostEntry.AddressList(0)
-        'Create a tcp/ip endpoint
-        Dim serverEndPoint As IPEndPoint
-        serverEndPoint = New IPEndPoint(ipAddr, OutGoingPort)
         'Listen for incomming connections
-        Dim server As TcpListener
-        server = New TcpListener(serverEndPoint)
+        Dim server As New TcpListener(Dns.Resolve(Dns.GetHostName()).AddressList(0), OutGoingPort)
         server.Start()
         listening = True
         While (listening)
@@ -404,20 +372,10 @@ Partial Public Class Server
     End Sub
 
     Public Sub ListenForFile()
-        Dim hostEntry As IPHostEntry
-        'Dns.GetHostName() gets the host name of the local computer
-        hostEntry = Dns.Resolve(Dns.GetHostName())
-        Dim ipAddr As IPAddress
-        ipAddr = hostEntry.AddressList(0)
         Dim listening As Boolean
-        'Create a tcp/ip endpoint
-        Dim serverEndPoint As IPEndPoint
-        serverEndPoint = New IPEndPoint(ipAddr, FilePort)
         'Listen for incomming connections
-        Dim server As TcpListener
-        server = New TcpListener(serverEndPoint)
+        Dim server As New TcpListener(Dns.Resolve(Dns.GetHostName()).AddressList(0), FilePort)
         Dim fileplace As String
-        Dim msg As String
         Dim client As TcpClient = Nothing
         Try
             server.Start()
@@ -466,8 +424,7 @@ Partial Public Class Server
                     End Using
                 End Using
 
-                msg = FILENAME & " is Recived" & vbNewLine & " And Saved In " & fileplace
-                MESS = msg
+                MESS = FILENAME & " is Recived" & vbNewLine & " And Saved In " & fileplace
                 OutPutBox.Invoke(New ShowMessageCallback_Uno(AddressOf Me.ShowMessage_Uno), New Object() {MESS})
 
                 client.Close()
@@ -573,20 +530,12 @@ Partial Public Class Server
         Try
             Dim strServer As String
             strServer = Client
-            Dim port As Int32
-            port = IncomingPort
 
-            Dim HostEntry As IPHostEntry
-            HostEntry = Dns.Resolve(strServer)
-            Dim ipAddr As IPAddress
-            ipAddr = HostEntry.AddressList(0)
-            Dim serverEndPoint As IPEndPoint
-            serverEndPoint = New IPEndPoint(ipAddr, port)
             '--------------------------------
             'connect to remote server
             '--------------------------------
             tcpClient = New TcpClient()
-            tcpClient.Connect(serverEndPoint)
+            tcpClient.Connect(New IPEndPoint(Dns.Resolve(strServer).AddressList(0), IncomingPort))
             '--------------------------------
 
             '--------------------------------
@@ -597,46 +546,35 @@ Partial Public Class Server
 
             Dim writer As StreamWriter
             writer = New StreamWriter(networkStream)
-            Dim sendStr As String
             If Action = "SHUTDOWN" Then
-                sendStr = "###SHUTDOWN###"
-                writer.WriteLine(sendStr)
+                writer.WriteLine("###SHUTDOWN###")
             End If
             If Action = "REBOOT" Then
-                sendStr = "###REBOOT###"
-                writer.WriteLine(sendStr)
+                writer.WriteLine("###REBOOT###")
             End If
             If Action = "LOGOFF" Then
-                sendStr = "###LOGOFF###"
-                writer.WriteLine(sendStr)
+                writer.WriteLine("###LOGOFF###")
             End If
             If Action = "LOCKCMD" Then
-                sendStr = "###LOCKCMD###"
-                writer.WriteLine(sendStr)
+                writer.WriteLine("###LOCKCMD###")
             End If
             If Action = "UNLOCKCMD" Then
-                sendStr = "###UNLOCKCMD###"
-                writer.WriteLine(sendStr)
+                writer.WriteLine("###UNLOCKCMD###")
             End If
             If Action = "MESSAGE" Then
-                sendStr = "###MESSAGE###" & MESS
-                writer.WriteLine(sendStr)
+                writer.WriteLine("###MESSAGE###" & MESS)
             End If
             If Action = "DISTASK" Then
-                sendStr = "###DISTASK###"
-                writer.WriteLine(sendStr)
+                writer.WriteLine("###DISTASK###")
             End If
             If Action = "ENABLETASK" Then
-                sendStr = "###ENABLETASK###"
-                writer.WriteLine(sendStr)
+                writer.WriteLine("###ENABLETASK###")
             End If
             If Action = "CONNECT" Then
-                sendStr = "###CONNECT###"
-                writer.WriteLine(sendStr)
+                writer.WriteLine("###CONNECT###")
             End If
             If Action = "to" Then
-                sendStr = "to"
-                writer.WriteLine(sendStr)
+                writer.WriteLine("to")
             End If
             writer.Flush()
             '--------------------------------

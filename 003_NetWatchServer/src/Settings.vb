@@ -48,7 +48,7 @@ Public Class Settings
         ElseIf Val(txtDport.Text) = Val(txtIport.Text) Or Val(txtDport.Text) = Val(txtOutP.Text) Or Val(txtDport.Text) = Val(txtFport.Text) Then
             MessageBox.Show("Please provide Unique Port")
 
-        ElseIf Val(txtIport.Text) > 65535 Or Val(txtOutP.Text) > 65535 Or Val(txtFport.Text) > 65535 Or Val(txtDport.Text) > 65535 Then
+        ElseIf Val(txtIport.Text) > IPEndPoint.MaxPort Or Val(txtOutP.Text) > IPEndPoint.MaxPort Or Val(txtFport.Text) > IPEndPoint.MaxPort Or Val(txtDport.Text) > IPEndPoint.MaxPort Then
             MessageBox.Show("Please provide Valid Port")
         Else
             ' Val turns the digits into a number, and the KeyPress handlers and a MaxLength of 5
@@ -59,19 +59,16 @@ Public Class Settings
             If flag = True Then
                 MessageBox.Show("This Tcp Incoming Port Is already Using By Program!Please Specify Another")
             Else
-                flag = False
                 flag = CheckPort(CInt(Val(txtOutP.Text)))
 
                 If flag = True Then
                     MessageBox.Show("This Tcp Outgoing Port Is already Using By Program!Please Specify Another")
                 Else
-                    flag = False
                     flag = CheckPort(CInt(Val(txtFport.Text)))
 
                     If flag = True Then
                         MessageBox.Show("This Tcp File Transfer Port Is already Using By Program!Please Specify Another")
                     Else
-                        flag = False
                         flag = CheckPort(CInt(Val(txtDport.Text)))
 
                         If flag = True Then
@@ -141,12 +138,7 @@ Public Class Settings
     ''' means the port is free.
     ''' </summary>
     Private Function CheckPort(ByVal p As Integer) As Boolean
-        Dim ep As IPEndPoint
-        Dim listener As TcpListener
-        Dim entry As IPHostEntry = Dns.Resolve(Dns.GetHostName)
-        Dim ipAddress As IPAddress = entry.AddressList(0)
-        ep = New IPEndPoint(ipAddress, p)
-        listener = New TcpListener(ep)
+        Dim listener As New TcpListener(Dns.Resolve(Dns.GetHostName).AddressList(0), p)
         Try
             listener.Start()
         Catch ex As SocketException
@@ -160,14 +152,14 @@ Public Class Settings
     End Function
 
     ''' <summary>
-    ''' Only digits (codes 48 to 57), backspace (8) and Enter (13) get through. Enter moves focus to
+    ''' Only digits (codes 48 to 57), backspace and Enter get through. Enter moves focus to
     ''' the outgoing port box instead of being typed, and setting Handled drops every other key.
     ''' </summary>
     Private Sub txtIport_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtIport.KeyPress
         If (Asc(e.KeyChar) >= 48 And Asc(e.KeyChar) <= 57) Then
 
-        ElseIf Asc(e.KeyChar) = 8 Then
-        ElseIf Asc(e.KeyChar) = 13 Then
+        ElseIf e.KeyChar = ControlChars.Back Then
+        ElseIf e.KeyChar = ControlChars.Cr Then
             txtOutP.Focus()
         Else
             e.Handled = True
@@ -184,8 +176,8 @@ Public Class Settings
     Private Sub txtOutP_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtOutP.KeyPress
         If (Asc(e.KeyChar) >= 48 And Asc(e.KeyChar) <= 57) Then
 
-        ElseIf Asc(e.KeyChar) = 8 Then
-        ElseIf Asc(e.KeyChar) = 13 Then
+        ElseIf e.KeyChar = ControlChars.Back Then
+        ElseIf e.KeyChar = ControlChars.Cr Then
             cmdSave.Focus()
         Else
             e.Handled = True
@@ -202,8 +194,8 @@ Public Class Settings
     Private Sub txtFport_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtFport.KeyPress
         If (Asc(e.KeyChar) >= 48 And Asc(e.KeyChar) <= 57) Then
 
-        ElseIf Asc(e.KeyChar) = 8 Then
-        ElseIf Asc(e.KeyChar) = 13 Then
+        ElseIf e.KeyChar = ControlChars.Back Then
+        ElseIf e.KeyChar = ControlChars.Cr Then
             txtOutP.Focus()
         Else
             e.Handled = True
@@ -220,8 +212,8 @@ Public Class Settings
     Private Sub txtDport_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDport.KeyPress
         If (Asc(e.KeyChar) >= 48 And Asc(e.KeyChar) <= 57) Then
 
-        ElseIf Asc(e.KeyChar) = 8 Then
-        ElseIf Asc(e.KeyChar) = 13 Then
+        ElseIf e.KeyChar = ControlChars.Back Then
+        ElseIf e.KeyChar = ControlChars.Cr Then
             txtOutP.Focus()
         Else
             e.Handled = True

@@ -77,15 +77,10 @@ Public Class frmBrowse
             ' SearchComputers sets the thread name to the computer name before Start, so this is
             ' the host to probe.
             Dim strCName As String = Threading.Thread.CurrentThread.Name
-            Dim nPort As Integer = IncomingPort
-            'Resolve hostname to IP Address
-            Dim ipHost As System.Net.IPHostEntry = System.Net.Dns.Resolve(strCName)
-            ' Only the first resolved address is tried.
-            Dim ipAddr As System.Net.IPAddress = ipHost.AddressList(0)
             'Initiate a connection
-            Dim ipEndPoint As New System.Net.IPEndPoint(ipAddr, nPort)
             tcpClient = New TcpClient()
-            tcpClient.Connect(ipEndPoint)
+            ' Only the first resolved address is tried.
+            tcpClient.Connect(New System.Net.IPEndPoint(System.Net.Dns.Resolve(strCName).AddressList(0), IncomingPort))
             'Open a NetworkStream for data transion
             Dim networkStream As NetworkStream = tcpClient.GetStream()
             Dim streamSend As New StreamWriter(networkStream)
@@ -94,8 +89,7 @@ Public Class frmBrowse
             streamSend.WriteLine("###CONNECT###")
             streamSend.Flush()
             Dim streamRead As New StreamReader(networkStream)
-            Dim strResponse As String = streamRead.ReadLine()
-            If strResponse = "###OK###" Then
+            If streamRead.ReadLine() = "###OK###" Then
                 ' Grid rows may only be added on the UI thread, hence Invoke.
                 dtgClient.Invoke(New UpdateActiveList(AddressOf UpdateList), strCName)
                 Threading.Interlocked.Increment(probesEnded)
@@ -114,11 +108,9 @@ Public Class frmBrowse
     End Sub
     Private Sub UpdateList(ByVal host As String)
         Try
-            Dim ipHost As System.Net.IPHostEntry = System.Net.Dns.GetHostEntry(host)
-            Dim ipAddr As System.Net.IPAddress() = ipHost.AddressList
             ' The values follow the grid's column order: Select, Computer Name, IP Address. The
             ' address is looked up again here rather than passed in.
-            Dim st() As String = {False, host, ipAddr(0).ToString}
+            Dim st() As String = {False, host, System.Net.Dns.GetHostEntry(host).AddressList(0).ToString}
             dtgClient.Rows.Add(st)
         Catch ex As Exception
         End Try
