@@ -10,7 +10,7 @@ Public Module ClientProcess
         Dim here As String = Path.GetDirectoryName(GetType(ClientProcess).Assembly.Location)
         ' tests/<project>/bin/<configuration>/net48: the client of the same configuration.
         Dim config As String = Path.GetFileName(Path.GetDirectoryName(here))
-        Dim dir As String = Path.GetFullPath(Path.Combine(here, "../../../../../001_NetWatchClient/src/bin", config, "net48"))
+        Dim dir As String = Path.GetFullPath(Path.Combine(here, "../../../../../NetWatchClient/src/bin", config, "net48"))
         Dim home As String = Path.Combine(Path.GetTempPath(), "nw-readme-client-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(home)
         Dim psi As New ProcessStartInfo(Path.Combine(dir, "NetWatchClient"), """" & Path.Combine(dir, "NetWatchClient.exe") & """")
