@@ -9,23 +9,23 @@ Public Class UnForm
 
         ValidateUninstall = False
 
-        Dim password As String
+        Dim storedHash As String
         Dim netwatchKey As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\ObtaZo\Netwatch", True)
 
         If netwatchKey Is Nothing Then
 
-            password = HashPassword("admin")
+            storedHash = HashPassword("admin")
 
         Else
 
-            Dim str As Object = netwatchKey.GetValue("pwval")
+            Dim storedValue As Object = netwatchKey.GetValue("pwval")
 
-            If str Is Nothing Then
+            If storedValue Is Nothing Then
 
-                password = HashPassword("admin")
+                storedHash = HashPassword("admin")
             Else
 
-                password = str.ToString
+                storedHash = storedValue.ToString
 
             End If
 
@@ -33,7 +33,7 @@ Public Class UnForm
 
         End If
 
-        If Not PasswordMatches(txtPassword.Text, password) Then
+        If Not PasswordMatches(txtPassword.Text, storedHash) Then
 
             MessageBox.Show("Plase Enter Valid Password")
 

@@ -8,18 +8,18 @@ Public Class ChangePass
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         Dim objRegistryKey As RegistryKey = Nothing
-        Dim strPass As String
+        Dim storedHash As String
         Try
             objRegistryKey = Registry.CurrentUser.OpenSubKey("Software\ObtaZo\Netwatch", True)
             If objRegistryKey Is Nothing Then
-                strPass = HashPassword("admin")
+                storedHash = HashPassword("admin")
             Else
-                Dim strPassword As Object
-                strPassword = objRegistryKey.GetValue("pwval")
-                If strPassword Is Nothing Then
-                    strPass = HashPassword("admin")
+                Dim storedValue As Object
+                storedValue = objRegistryKey.GetValue("pwval")
+                If storedValue Is Nothing Then
+                    storedHash = HashPassword("admin")
                 Else
-                    strPass = strPassword.ToString
+                    storedHash = storedValue.ToString
                 End If
             End If
 
@@ -39,7 +39,7 @@ Public Class ChangePass
                 MessageBox.Show("Current Password and Confirm Password is not Same")
                 Exit Sub
             End If
-            If Not PasswordMatches(txtCurrentPass.Text, strPass) Then
+            If Not PasswordMatches(txtCurrentPass.Text, storedHash) Then
                 MessageBox.Show("Current Password is Wrong")
                 Exit Sub
             End If

@@ -14,15 +14,15 @@ Public Class frmProcess
     ''' </summary>
     Private Sub GetAllProcess()
         dtgProcess.Rows.Clear()
-        Dim RunningParentProcesses As System.Diagnostics.Process()
+        Dim RunningProcesses As System.Diagnostics.Process()
 
-        RunningParentProcesses = System.Diagnostics.Process.GetProcesses()
+        RunningProcesses = System.Diagnostics.Process.GetProcesses()
         Dim i As Integer
         Dim r As System.Diagnostics.Process
         Dim ProcessorTime As String
         Dim Name As String
-        For i = 0 To RunningParentProcesses.Length - 1
-            r = RunningParentProcesses(i)
+        For i = 0 To RunningProcesses.Length - 1
+            r = RunningProcesses(i)
             ' Lets the form process pending messages once per process while a long list is built.
             Application.DoEvents()
             ProcessorTime = "0"
@@ -62,15 +62,15 @@ Public Class frmProcess
     ''' </summary>
     Private Sub GetAllProcessW()
         dtgProcess.Rows.Clear()
-        Dim RunningParentProcesses As System.Diagnostics.Process()
+        Dim RunningProcesses As System.Diagnostics.Process()
 
-        RunningParentProcesses = System.Diagnostics.Process.GetProcesses()
+        RunningProcesses = System.Diagnostics.Process.GetProcesses()
         Dim i As Integer
         Dim r As System.Diagnostics.Process
         Dim ProcessorTime As String
         Dim Name As String
-        For i = 0 To RunningParentProcesses.Length - 1
-            r = RunningParentProcesses(i)
+        For i = 0 To RunningProcesses.Length - 1
+            r = RunningProcesses(i)
             Application.DoEvents()
             Dim RC As System.Diagnostics.Process
             For Each RC In System.Diagnostics.Process.GetProcessesByName(r.ProcessName)

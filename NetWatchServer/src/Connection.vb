@@ -27,7 +27,7 @@ Public Module Connection
     ''' <summary>Name of the file announced by ###FILE###, received next on FilePort.</summary>
     Public FILENAME As String
     ''' <summary>True while a message is sent to every client, so no confirmation is shown per client.</summary>
-    Public MsgBool As Boolean
+    Public SendingToAll As Boolean
 
     ''' <summary>Names of the clients that answered CONNECT.</summary>
     Public activeList As List(Of String)

@@ -82,7 +82,7 @@ Partial Public Class Server
     End Sub
 
     ''' <summary>
-    ''' Sends the message to each active client in turn on one thread; MsgBool holds back the
+    ''' Sends the message to each active client in turn on one thread; SendingToAll holds back the
     ''' confirmation box for each.
     ''' </summary>
     Private Sub tbl_btn_Send_All_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbl_btn_Send_All.Click
@@ -94,13 +94,13 @@ Partial Public Class Server
     End Sub
 
     Private Sub SendMessageToAll()
-        MsgBool = True
+        SendingToAll = True
         For Each host As String In activeList.ToArray()
             Client = host
             Action = "MESSAGE"
             SendMessage()
         Next
-        MsgBool = False
+        SendingToAll = False
     End Sub
 
     ''' <summary>

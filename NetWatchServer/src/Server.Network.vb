@@ -586,7 +586,7 @@ Partial Public Class Server
                 If Action = "CONNECT" Then
                     lstActive.Invoke(New UpdateActiveList(AddressOf Me.UpdateList), New Object() {strServer})
                 End If
-                If MsgBool Then
+                If SendingToAll Then
                     'active
                 Else
                     MsgBox("Operation Performed!!!", MsgBoxStyle.Information, "Accepted by client")

@@ -23,7 +23,7 @@ Public Class Settings
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
 
         Dim oRegistry As RegistryKey
-        Dim flag As Boolean
+        Dim portInUse As Boolean
 
         If txtIport.Text = "" Then
             MessageBox.Show("Please Enter Incoming Port")
@@ -54,24 +54,24 @@ Public Class Settings
             ' Val turns the digits into a number, and the KeyPress handlers and a MaxLength of 5
             ' keep each box to at most five digits. A True result means the port could not be
             ' bound, and the ports after it are not checked.
-            flag = CheckPort(CInt(Val(txtIport.Text)))
+            portInUse = CheckPort(CInt(Val(txtIport.Text)))
 
-            If flag = True Then
+            If portInUse = True Then
                 MessageBox.Show("This Tcp Incoming Port Is already Using By Program!Please Specify Another")
             Else
-                flag = CheckPort(CInt(Val(txtOutP.Text)))
+                portInUse = CheckPort(CInt(Val(txtOutP.Text)))
 
-                If flag = True Then
+                If portInUse = True Then
                     MessageBox.Show("This Tcp Outgoing Port Is already Using By Program!Please Specify Another")
                 Else
-                    flag = CheckPort(CInt(Val(txtFport.Text)))
+                    portInUse = CheckPort(CInt(Val(txtFport.Text)))
 
-                    If flag = True Then
+                    If portInUse = True Then
                         MessageBox.Show("This Tcp File Transfer Port Is already Using By Program!Please Specify Another")
                     Else
-                        flag = CheckPort(CInt(Val(txtDport.Text)))
+                        portInUse = CheckPort(CInt(Val(txtDport.Text)))
 
-                        If flag = True Then
+                        If portInUse = True Then
                             MessageBox.Show("This Tcp Desktop Transfer  Port Is already Using By Program!Please Specify Another")
                         Else
                             Dim ans As DialogResult

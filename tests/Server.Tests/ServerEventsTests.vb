@@ -204,7 +204,7 @@ Public Class ServerEventsTests
         Assert.True(Ui.WaitFor(Function() ClientOutput().Contains("Server: Hello all")), ClientOutput())
         Idle()
         Assert.Equal("Operation Performed!!!", ServerApp.UI.Said())
-        Assert.False(MsgBool)
+        Assert.False(SendingToAll)
     End Sub
 
     <Fact>
