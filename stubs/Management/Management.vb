@@ -354,26 +354,26 @@ Namespace Global.System.Management
                 Next
                 Dim physical As String = If(c.ContainsKey("physical id"), c("physical id"), "0")
                 If Not c.ContainsKey("vendor_id") OrElse Not seen.Add(physical) Then Continue For
-                Dim family As Integer = CInt(Val(Get1(c, "cpu family")))
-                Dim model As Integer = CInt(Val(Get1(c, "model")))
-                Dim stepping As Integer = CInt(Val(Get1(c, "stepping")))
+                Dim family As Integer = CInt(Val(FieldOrEmpty(c, "cpu family")))
+                Dim model As Integer = CInt(Val(FieldOrEmpty(c, "model")))
+                Dim stepping As Integer = CInt(Val(FieldOrEmpty(c, "stepping")))
                 Dim p As Dictionary(Of String, Object) = NewProps()
                 p("DeviceID") = "CPU" & list.Count
-                p("Name") = Get1(c, "model name")
+                p("Name") = FieldOrEmpty(c, "model name")
                 p("Manufacturer") = c("vendor_id")
                 p("Description") = If(Environment.Is64BitOperatingSystem, If(c("vendor_id") = "GenuineIntel", "Intel64", "AMD64"), "x86") & " Family " & family & " Model " & model & " Stepping " & stepping
-                p("ProcessorId") = ProcessorId(family, model, stepping, Get1(c, "flags"))
-                p("MaxClockSpeed") = CUInt(Math.Round(Val(Get1(c, "cpu MHz"))))
+                p("ProcessorId") = ProcessorId(family, model, stepping, FieldOrEmpty(c, "flags"))
+                p("MaxClockSpeed") = CUInt(Math.Round(Val(FieldOrEmpty(c, "cpu MHz"))))
                 p("CurrentClockSpeed") = p("MaxClockSpeed")
-                p("NumberOfCores") = CUInt(Math.Max(1, Val(Get1(c, "cpu cores"))))
-                p("NumberOfLogicalProcessors") = CUInt(Math.Max(1, Val(Get1(c, "siblings"))))
-                p("L2CacheSize") = CUInt(Val(Get1(c, "cache size")))
+                p("NumberOfCores") = CUInt(Math.Max(1, Val(FieldOrEmpty(c, "cpu cores"))))
+                p("NumberOfLogicalProcessors") = CUInt(Math.Max(1, Val(FieldOrEmpty(c, "siblings"))))
+                p("L2CacheSize") = CUInt(Val(FieldOrEmpty(c, "cache size")))
                 list.Add(p)
             Next
             Return list
         End Function
 
-        Private Function Get1(ByVal d As Dictionary(Of String, String), ByVal key As String) As String
+        Private Function FieldOrEmpty(ByVal d As Dictionary(Of String, String), ByVal key As String) As String
             Dim v As String = Nothing
             Return If(d.TryGetValue(key, v), v, "")
         End Function
@@ -418,10 +418,10 @@ Namespace Global.System.Management
                     Dim i As Integer = line.IndexOf(":"c)
                     If i > 0 AndAlso Not line.StartsWith(" ") Then f(line.Substring(0, i)) = line.Substring(i + 1).Trim()
                 Next
-                If Not Get1(f, "Status").EndsWith("installed") OrElse Get1(f, "Status").EndsWith("not-installed") Then Continue For
-                Dim name As String = Get1(f, "Package")
+                If Not FieldOrEmpty(f, "Status").EndsWith("installed") OrElse FieldOrEmpty(f, "Status").EndsWith("not-installed") Then Continue For
+                Dim name As String = FieldOrEmpty(f, "Package")
                 Dim listFile As String = "/var/lib/dpkg/info/" & name & ".list"
-                If Not IO.File.Exists(listFile) Then listFile = "/var/lib/dpkg/info/" & name & ":" & Get1(f, "Architecture") & ".list"
+                If Not IO.File.Exists(listFile) Then listFile = "/var/lib/dpkg/info/" & name & ":" & FieldOrEmpty(f, "Architecture") & ".list"
                 Dim folder As String = ""
                 Dim installed As String = ""
                 If IO.File.Exists(listFile) Then
@@ -433,9 +433,9 @@ Namespace Global.System.Management
                 End If
                 Dim p As Dictionary(Of String, Object) = NewProps()
                 p("Name") = name
-                p("Description") = Get1(f, "Description")
-                p("Vendor") = Regex.Replace(Get1(f, "Maintainer"), "\s*<[^>]*>", "")
-                p("Version") = Get1(f, "Version")
+                p("Description") = FieldOrEmpty(f, "Description")
+                p("Vendor") = Regex.Replace(FieldOrEmpty(f, "Maintainer"), "\s*<[^>]*>", "")
+                p("Version") = FieldOrEmpty(f, "Version")
                 p("InstallLocation") = folder
                 p("InstallDate") = installed
                 list.Add(p)
