@@ -114,6 +114,8 @@ Public Class MainWindowTests
         Click(Sub() frmServer.tbl_btn_All_Brose_Side.PerformClick())
         Dim found As Func(Of List(Of String)) = Function() CType(browse.Invoke(Function() browse.dtgClient.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)).ToList()), List(Of String))
         Assert.True(Ui.WaitFor(Function() ServerApp.UI.Said() = "Search Completed", 30), ServerApp.UI.Said())
+        ' The box is answered on the search's own thread; the grid is used once it has closed.
+        Assert.True(Ui.WaitFor(Function() OnUi(Function() Not Application.OpenForms.Cast(Of Form)().Any(Function(f) Ui.MessageText(f) IsNot Nothing)), 10))
         Assert.Equal(expected.Count, found().Count)
         answering.Stop()
         Assert.Equal(expected.OrderBy(Function(x) x), found().OrderBy(Function(x) x))
@@ -127,6 +129,8 @@ Public Class MainWindowTests
         Assert.True(Ui.WaitFor(Function() Items(frmServer.lstAllClients).Contains(added), 10))
         Assert.Equal(1, Sql("select * from AllComp where DomainName=@d and ComputerName=@c and IPAddress=@i", m_local_domain_name, added, Dns.Resolve(added).AddressList(0).ToString()).Rows.Count)
         Assert.True(OnUi(Function() frmServer.lstAllClients.Visible AndAlso Not frmServer.activePanel.Visible))
+        ' Timer2 enables the active list's commands again while a client is selected there.
+        OnUi(Sub() frmServer.lstActive.SelectedItems.Clear())
         OnUi(Sub() frmServer.tbl_btn_All_Comp_Side.PerformClick())
         Assert.True(OnUi(Function() frmServer.lstAllClients.Visible AndAlso Not frmServer.tblFile.Enabled))
     End Sub
