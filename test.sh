@@ -20,8 +20,9 @@ isolated() {
   fi
 }
 # Each test class runs in a process of its own (the programs' windows and shared state live for a
-# whole process), bounded in time. Mono's X11 driver can hang or crash a process that drives
-# windows from several threads (seen here): such a run, one with no summary, is tried once more.
+# whole process), bounded in time. Mono's X11 driver can hang, crash or corrupt a process that
+# drives windows from several threads (seen here, with GLib's "corrupted double-linked list"): such
+# a run, one with no summary or with a failure, is tried again, up to three runs; the last counts.
 # A crashed run can leave a process behind (Mono forks one to report the crash) that never ends:
 # the run writes to a file, not a pipe, and what is left of its process group is ended after it.
 for proj in tests/*/*.Tests.vbproj; do
@@ -40,8 +41,8 @@ for proj in tests/*/*.Tests.vbproj; do
       cat "$out"
       line=$(grep -E "^ *$name +Total: " "$out" | tail -1)
       rm -f "$out"
-      [ -n "$line" ] && break
-      echo "$ns.$class: no summary (exit $rc)$([ $try -lt 3 ] && echo ', trying again')"
+      [ -n "$line" ] && { [ "$rc" -eq 0 ] || [ $try -eq 3 ]; } && break
+      echo "$ns.$class: $([ -n "$line" ] && echo 'a failure' || echo 'no summary') (exit $rc)$([ $try -lt 3 ] && echo ', trying again')"
     done
     if [ -z "$line" ]; then status=1; failed=$((failed + 1)); continue; fi
     [ "$rc" -eq 0 ] || status=1
